@@ -10,7 +10,7 @@ Friend Class FormAbout
         ' appears separately.
         labVersion.Text = My.Application.Info.Version.Major & "." & Support.Format(My.Application.Info.Version.Minor, "00")
         LabelBuild.Text = My.Application.Info.Version.Build
-        If FormMain.UsingRenneLor Then
+        If FormMain.UsingNormeLorService Then
             LabelUsingService.Text = gLocalize.GetString("Yes")
         Else
             LabelUsingService.Text = gLocalize.GetString("No")

@@ -178,23 +178,23 @@ Public Class FormDeviceExplorer
                 End If
                 ' The filter 128 is the same value stored later as a file item's Tag and tested in
                 ' ActivateListViewItem. The loop handles folders as well, which it tells apart
-                ' through FA_DIREC in fstAttr.
+                ' through FILE_ATTRIBUTE_DIRECTORY in fstAttr.
                 rc = DI_FindNextVolumeDirEntry(volnum, True, 128, folderItem, fstAttr)
                 Do Until rc <> 0
                     DI_GetVolumeDirEntryInfo(volnum, folderItem, fstAttr, fileSize, fstCr, fstAcc, fldTime)
                     Dim attributesString As String
                     attributesString = ""
-                    If (fstAttr And FA_READ_ONLY) = FA_READ_ONLY Then attributesString += "R"
-                    If (fstAttr And FA_HIDDEN) = FA_HIDDEN Then attributesString += "H"
-                    If (fstAttr And FA_SYSTEM) = FA_SYSTEM Then attributesString += "S"
-                    If (fstAttr And FA_ARCHIVE) = FA_ARCHIVE Then attributesString += "A"
+                    If (fstAttr And FILE_ATTRIBUTE_READONLY) = FILE_ATTRIBUTE_READONLY Then attributesString += "R"
+                    If (fstAttr And FILE_ATTRIBUTE_HIDDEN) = FILE_ATTRIBUTE_HIDDEN Then attributesString += "H"
+                    If (fstAttr And FILE_ATTRIBUTE_SYSTEM) = FILE_ATTRIBUTE_SYSTEM Then attributesString += "S"
+                    If (fstAttr And FILE_ATTRIBUTE_ARCHIVE) = FILE_ATTRIBUTE_ARCHIVE Then attributesString += "A"
                     Dim fileTimeString As String
                     ' fldTime is read as a UTC Windows file time. FromFileTimeUtc throws on a
                     ' negative value, which ends the whole listing through the Catch.
                     fileTimeString = DateTime.FromFileTimeUtc(fldTime)
 
-                    If (fstAttr And FA_DIREC) = FA_DIREC Then
-                        AddNewFileListNode(folderItem, FA_DIREC, 0, "", 0, fileTimeString, fldTime, attributesString, attributesString)
+                    If (fstAttr And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
+                        AddNewFileListNode(folderItem, FILE_ATTRIBUTE_DIRECTORY, 0, "", 0, fileTimeString, fldTime, attributesString, attributesString)
                     Else
                         Dim filePath As String
                         Dim fs As FileStream
@@ -328,7 +328,7 @@ Public Class FormDeviceExplorer
                 If DI_SetCurrentVolumeDir(nodeVolNum, fullPath) <> 0 Then
                     Throw New ApplicationException("Can not set current volume directory")
                 End If
-                rc = DI_FindNextVolumeDirEntry(nodeVolNum, True, FA_DIREC, folderItem, fstAttr)
+                rc = DI_FindNextVolumeDirEntry(nodeVolNum, True, FILE_ATTRIBUTE_DIRECTORY, folderItem, fstAttr)
                 Do Until rc <> 0
                     Dim newnode As TreeNode
                     newnode = New TreeNode(folderItem)
@@ -337,7 +337,7 @@ Public Class FormDeviceExplorer
                     newnode.ImageKey = "Folder"
                     newnode.SelectedImageKey = "FolderOpen"
                     node.Nodes.Add(newnode)
-                    rc = DI_FindNextVolumeDirEntry(nodeVolNum, False, FA_DIREC, folderItem, fstAttr)
+                    rc = DI_FindNextVolumeDirEntry(nodeVolNum, False, FILE_ATTRIBUTE_DIRECTORY, folderItem, fstAttr)
                 Loop
                 DI_CloseDiskImage()
             Else
@@ -529,7 +529,7 @@ Public Class FormDeviceExplorer
                     If msgResult = MsgBoxResult.Yes Then
                         Dim i As Integer
                         For i = 0 To ListView.SelectedItems.Count - 1
-                            If ListView.SelectedItems.Item(i).Tag = FA_DIREC Then
+                            If ListView.SelectedItems.Item(i).Tag = FILE_ATTRIBUTE_DIRECTORY Then
                                 'Delete a folder
                                 directory = mSelectedDirectory & ListView.SelectedItems.Item(i).Text
                                 ResultRc = DI_DeleteVolumeDir(mSelectedVolumeNumber, directory)
@@ -843,7 +843,7 @@ Public Class FormDeviceExplorer
             For Each item In ListView.SelectedItems
                 Application.DoEvents()
 
-                If item.Tag = FA_DIREC Then
+                If item.Tag = FILE_ATTRIBUTE_DIRECTORY Then
                     ' Runs with showDialogs False and extractFullFolders False, so there are no
                     ' per-folder prompts and no success message. CopyFolderToHardDisk catches all
                     ' of its own exceptions, including cancel, so the loop goes on with the next
@@ -1013,7 +1013,7 @@ Public Class FormDeviceExplorer
     ''' </summary>
     Private Sub RunListViewDoubleClickAction()
         Try
-            If ListView.SelectedItems.Item(0).Tag = FA_DIREC Then
+            If ListView.SelectedItems.Item(0).Tag = FILE_ATTRIBUTE_DIRECTORY Then
                 ActivateTreeViewNode(mSelectedDirectoryNode)
             Else
                 RunFile(FormStartFile.startMethods.Open)
@@ -1050,7 +1050,7 @@ Public Class FormDeviceExplorer
         Try
             TreeView.SelectedNode = Nothing
             If ListView.SelectedItems.Count = 1 Then
-                ' Tag 128 marks file items created by RefreshFiles; folders carry FA_DIREC.
+                ' Tag 128 marks file items created by RefreshFiles; folders carry FILE_ATTRIBUTE_DIRECTORY.
                 If ListView.SelectedItems.Item(0).Tag = 128 Then
                     GUIConfigureContextMenu(False, True, True, True, True, ListView.SelectedItems.Item(0).Text, True, True)
 
@@ -1595,11 +1595,11 @@ Public Class FormDeviceExplorer
             BaseFolder = BaseFolder & "\"
         End If
         returnCode = DI_SetCurrentVolumeDir(VolumeNum, BaseFolder)
-        returnCode = DI_FindNextVolumeDirEntry(VolumeNum, True, FA_DIREC, result, fstAttr)
+        returnCode = DI_FindNextVolumeDirEntry(VolumeNum, True, FILE_ATTRIBUTE_DIRECTORY, result, fstAttr)
         Do Until returnCode <> 0
             FoldersInVolume.Add(BaseFolder & result)
             AllFolders.Add(BaseFolder & result)
-            returnCode = DI_FindNextVolumeDirEntry(VolumeNum, False, FA_DIREC, result, fstAttr)
+            returnCode = DI_FindNextVolumeDirEntry(VolumeNum, False, FILE_ATTRIBUTE_DIRECTORY, result, fstAttr)
         Loop
         For Each folders As Object In AllFolders
             CollectAllFoldersFromVolumeEx(VolumeNum, folders.ToString)
@@ -1807,7 +1807,7 @@ Public Class FormDeviceExplorer
                     Throw New ApplicationException(gLocalize.GetString("CopyError") & folderCoppy & item)
                 End If
 
-                If (fstAttr And FA_DIREC) = FA_DIREC Then
+                If (fstAttr And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
                     If Not Directory.Exists(folderCoppy & item) Then
                         Directory.CreateDirectory(folderCoppy & item)
                     End If

@@ -178,13 +178,13 @@ Friend Class FormDriveProperties
 
             ' A MediaType not listed here leaves labTyp at its designer text.
             Select Case gDriveInformationTable(intDriveNumber).MediaType
-                Case DriveSpecificationsXP.CSTR_Device_MediaTypes.HardDisk
+                Case DRIVE_FIXED
                     labTyp.Text = gLocalize.GetString("HardDisk")
 
-                Case DriveSpecificationsXP.CSTR_Device_MediaTypes.RemovableDevice
+                Case DRIVE_REMOVABLE
                     labTyp.Text = gLocalize.GetString("RemoveableDevice")
 
-                Case DriveSpecificationsXP.CSTR_Device_MediaTypes.NotFound
+                Case DRIVE_UNKNOWN
                     labTyp.Text = gLocalize.GetString("UnkownDevice")
 
             End Select

@@ -43,6 +43,11 @@ Partial Class FormMain
         Public dbch_devicetype As Integer
         Public dbch_reserved As Integer
     End Structure
+    Private Const WM_DEVICECHANGE As Integer = &H219
+    Private Const DBT_DEVNODES_CHANGED As Integer = &H7
+    Private Const DBT_DEVICEARRIVAL As Integer = &H8000
+    Private Const DBT_DEVICEREMOVECOMPLETE As Integer = &H8004
+    Private Const DBT_DEVTYP_VOLUME As Integer = &H2
 
     Private Sub BackgroundWorkerCreateImage_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerCreateImage.RunWorkerCompleted
 

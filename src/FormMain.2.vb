@@ -286,7 +286,7 @@ CreateStartDat_err:
 					.Volumes(i).FormatVolume = True
 					.Volumes(i).VolumeName = "VOLUME" & i
 					.Volumes(i).Format = eoiFatTableFormat.Fat
-					.Partitions(i).PartitionType = eoiPartiotionType.Fat32NoLBA
+					.Partitions(i).PartitionType = PARTITION_FAT32
 				Next
 
 				' This must come after the loop, because the loop resets Hidden to False on every

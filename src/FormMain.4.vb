@@ -140,11 +140,11 @@ err_GetDeviceInfo:
             With gDriveInformationTable(lngDriveNumber)
                 ' Media types other than these three add no prefix.
                 Select Case .MediaType
-                    Case DiskMediaType.Fixed
+                    Case DRIVE_FIXED
                         nodeText = nodeText & gLocalize.GetString("HardDisk")
-                    Case DiskMediaType.Removable
+                    Case DRIVE_REMOVABLE
                         nodeText = nodeText & gLocalize.GetString("RemoveableDevice")
-                    Case DiskMediaType.Unknown
+                    Case DRIVE_UNKNOWN
                         nodeText = nodeText & gLocalize.GetString("UnkownDevice")
                 End Select
                 logicalDriveLetters = LogicalDriveNumber2String(.LogicalDrives)
@@ -198,7 +198,7 @@ err_GetDeviceInfo:
             ' the first Manufacturer whose description matches exactly, or an empty string when
             ' none matches or loading fails. A Manufacturer without a ManufacturerDescription
             ' element makes the query throw, which also gives an empty string.
-            Dim xmlDatabase = XDocument.Load(Pfade.Executable_Startup & "\cfcards.config")
+            Dim xmlDatabase = XDocument.Load(My.Application.Info.DirectoryPath & "\cfcards.config")
             Dim ManufacturerDescriptions = From Manufacturers In xmlDatabase.Descendants("Manufacturer") _
                 Where (Manufacturers.Element("ManufacturerDescription").Value = ManufacturerDescription) _
                 Select Name = Manufacturers.Element("ManufacturerDescription").Value, ID = Manufacturers.Attribute("ID").Value
@@ -221,7 +221,7 @@ err_GetDeviceInfo:
         Try
 
 
-            Dim xmlDatabase = XDocument.Load(Pfade.Executable_Startup & "\cfcards.config")
+            Dim xmlDatabase = XDocument.Load(My.Application.Info.DirectoryPath & "\cfcards.config")
 
             ' The division is floating point and the result is rounded on assignment to Long, so
             ' 1,000,000,000 bytes gives 953.67 MB, stored as 954. A disk under half a megabyte
@@ -324,7 +324,7 @@ err_GetDeviceInfo:
         Try
 
 
-            Dim xmlDatabase = XDocument.Load(Pfade.Executable_Startup & "\cfcards.config")
+            Dim xmlDatabase = XDocument.Load(My.Application.Info.DirectoryPath & "\cfcards.config")
 
             Dim ProductID As String = DrvInfo.strProductID
             Dim VendorID As String = DrvInfo.strVendorID
@@ -412,11 +412,11 @@ err_GetDeviceInfo:
         ' Option values other than the three listed keep the drive visible. USB and PCMCIA match
         ' regardless of case. Any error, such as an index outside the table, hides the drive.
         Select Case lngDriveOptions
-            Case eeDriveFilter.eeDriveFilter_Show_All  'All
+            Case FixedDisks._Show  'All
                 ShowThisFixedDrive = True
-            Case eeDriveFilter.eeDriveFilter_None  'None of them
+            Case FixedDisks._NeverShow  'None of them
                 ShowThisFixedDrive = False
-            Case eeDriveFilter.eeDriveFilter_Special_USB_PCMCIA  'Spcial, like USB or PCMCIA
+            Case FixedDisks._ShowIfUSBorPCMCIA  'Spcial, like USB or PCMCIA
                 If (UCase$(gDriveInformationTable(lngDriveIndex).strBusType) = "USB") Or (UCase$(gDriveInformationTable(lngDriveIndex).strBusType) = "PCMCIA") Then
                 Else
                     ShowThisFixedDrive = False

@@ -355,25 +355,25 @@ EventExitSub:
     Public Function ConvertParitionIDToString(ByVal partID As Integer) As String
         Select Case partID
             ' Hidden and LBA variants map to the same label as their base type.
-            Case Brdiskimglib.PartitionTypes.FAT32, Brdiskimglib.PartitionTypes.HiddenFAT32, Brdiskimglib.PartitionTypes.FAT32LBA, Brdiskimglib.PartitionTypes.HiddenFAT32LBA
+            Case PARTITION_FAT32, PARTITION_FAT_32_HIDDEN, PARTITION_FAT32_XINT13, PARTITION_FAT_32_XINT13_HIDDEN
                 Return gLocalize.GetString("FAT32")
-            Case Brdiskimglib.PartitionTypes.FAT12, Brdiskimglib.PartitionTypes.FAT12H
+            Case PARTITION_FAT_12, PARTITION_FAT_12_HIDDEN
                 Return gLocalize.GetString("FAT12")
-            Case Brdiskimglib.PartitionTypes.FAT16, Brdiskimglib.PartitionTypes.FAT16A, Brdiskimglib.PartitionTypes.FAT16H
+            Case PARTITION_FAT_16, PARTITION_FAT_16_HIDDEN_BIGGER32, PARTITION_FAT_16_HIDDEN_SMALLER32
                 Return gLocalize.GetString("FAT16")
-            Case Brdiskimglib.PartitionTypes.NTFS
+            Case PARTITION_NTFS
                 Return gLocalize.GetString("NTFS")
-            Case Brdiskimglib.PartitionTypes.AnyFat
+            Case PARTITION_BR_ANYFAT
                 Return gLocalize.GetString("AnyFAT")
-            Case Brdiskimglib.PartitionTypes.FAT16B
+            Case PARTITION_FAT16_HUGE
                 Return gLocalize.GetString("FAT16")
-            Case Brdiskimglib.PartitionTypes.FAT16LBA_Win95
+            Case PARTITION_FAT16_WIN95_LBA
                 Return gLocalize.GetString("FAT16Win95LBA")
-            Case PartitionTypes.XPEEWF
+            Case PARTITION_XPE_EWF
                 Return gLocalize.GetString("XPEEWFPartitionType")
-            Case PartitionTypes.Linux_EXT2
+            Case PARTITION_EXT2
                 Return gLocalize.GetString("LinuxExt2")
-            Case PartitionTypes.Linux_SWAP
+            Case PARTITION_LINUX_SWAP
                 Return gLocalize.GetString("LinuxSwap")
             ' Any ID not listed, including valid types added later to the enumeration, is shown
             ' with the generic unknown-filesystem text.

@@ -466,7 +466,7 @@ Partial Friend Class FormMain
                         cNode.Name = "DRIVE:" & i
 
                         'Check if we should show that drive
-                        If ((gDriveInformationTable(Index).MediaType = EvviTec.eVirtualDiskMediaType.FIXED_MEDIA)) And (Not ShowThisFixedDrive(My.Settings.ShowFixedDrives, i)) Then
+                        If ((gDriveInformationTable(Index).MediaType = DRIVE_FIXED)) And (Not ShowThisFixedDrive(My.Settings.ShowFixedDrives, i)) Then
                             'Do not show this drive
                         Else
                             'Add the node

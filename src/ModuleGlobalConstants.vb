@@ -137,8 +137,7 @@ Module ModuleGlobalConstants
     ' Booleans
     Public bCancel As Boolean
 
-    ' Compress.dll functions
-    Public Declare Function CompressFile Lib "BrBinCompress.dll" (ByVal SourceFile As String, ByVal DestinationFile As String) As Integer
+    ' Compress.dll functions: CompressFile is in the BrBinCompress stand-in (stubs/)
 
 #End Region
 #Region "Constant-/Type Definitions"
@@ -153,6 +152,63 @@ Module ModuleGlobalConstants
     Public Enum eoiBootSectorType
         FromFile
         Fixed
+    End Enum
+    ''' <summary>
+    ''' Case values of the install's boot sector branch: Fixed loads the boot sector files (an OS
+    ''' configured eoiBootSectorType.FromFile), USERDEFINED uses FixedBootSectorType.
+    ''' </summary>
+    Public Enum bootsectorType
+        Fixed = 0
+        USERDEFINED = 1
+    End Enum
+    Public Enum eEOIFileSystemTypes
+        eEOIFileSystemFAT16
+        eEOIFileSystemFAT32
+    End Enum
+    Public Enum eoiFatTableFormat
+        Fat = 1
+    End Enum
+    ''' <summary>
+    ''' Results of CopyOS2Image, as the install tests them.
+    ''' </summary>
+    Public Enum eoiReturnCode
+        CanNotWriteToDiskImage = 5
+        CanNotWriteToOSFolderOnLocalDevice = 6
+        NotEnoughSpaceOnDiskImage = 7
+    End Enum
+    ''' <summary>
+    ''' Indexes into gApplicationDefinedOSConfig, contiguous from 0.
+    ''' </summary>
+    Public Enum eEOIOSNumTypes
+        eEOIOSWinCE40
+        eEOIOSBRWinCE50
+        eEOIOSWinXPE
+        eEOIOSDOS
+        eEOIOSEmpty
+        eEOIOSWES7
+    End Enum
+    ''' <summary>
+    ''' Indexes into gEOIActions, in the order the action list shows them.
+    ''' </summary>
+    Public Enum EOIActionNumTypes
+        eEOIActionInstallBrWindowsCE
+        eEOIActionInstallStandardWindowsCE
+        eEOIActionInstallBrWindowsXPE
+        eEOIActionInstallBrWindowsXPESecondaryPartition
+        eEOIActionCreateBIOSUpdate
+        eEOIActionCreateMSDOSStick
+        eEOIActionFormatDevice
+        eEOIActionCreateMSDOSCF
+        eEOIActionCreateBIOSCF
+        eEOIActionInstallWES7
+    End Enum
+    ''' <summary>
+    ''' The setting ShowFixedDrives (default 3: fixed drives only on USB or PCMCIA).
+    ''' </summary>
+    Public Enum FixedDisks
+        _Show = 1
+        _NeverShow = 2
+        _ShowIfUSBorPCMCIA = 3
     End Enum
     ' Festplatten/-Partitions Einstellungen für ein Betriebssystem in der Parameter Datei z.B. setup.config
     Public Structure eoiOSConfig
