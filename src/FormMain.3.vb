@@ -452,7 +452,7 @@ Error_Handler:
     Private Sub frmMain_Load(eventSender As System.Object, eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             'Initialize Disk Image Module
-            If DI_Initialize() <> 0 Then Throw New ApplicationException(gLocalize.GetString("CanNotInitNormeLorDll"))
+            If DI_Initialize() <> 0 Then Throw New ApplicationException(gLocalize.GetString("CanNotInitBrDiskImageDll"))
 
             'We Need Administrator Rights to access the disk drive
             If isAdministrator() = False Then

@@ -215,9 +215,7 @@ Partial Friend Class FormMain
         PrintLine(iFileNumber, "Product revision:                  " & gDriveInformationTable(GlobalSelectedDriveNumber).strProductRev)
         PrintLine(iFileNumber, "Serial number:                     " & gDriveInformationTable(GlobalSelectedDriveNumber).strSerialNumber)
         PrintLine(iFileNumber, "Vendor ID:                         " & gDriveInformationTable(GlobalSelectedDriveNumber).strVendorID)
-        ' The stored size is multiplied by 10000 before it is labelled as bytes. A stored 51200
-        ' prints as 512000000 bytes. The partition and volume sizes below use the same factor.
-        PrintLine(iFileNumber, "Size:                              " & CStr(CDbl(CStr(gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize)) * 10000) & " bytes")
+        PrintLine(iFileNumber, "Size:                              " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize) & " bytes")
         PrintLine(iFileNumber, "Bus type:                          " & gDriveInformationTable(GlobalSelectedDriveNumber).strBusType)
         '----------------------------------------------------------------------- 
         PrintLine(iFileNumber, "")
@@ -242,10 +240,10 @@ Partial Friend Class FormMain
 
             PrintLine(iFileNumber, "Partition:                         " & CStr(iCount + 1))
             PrintLine(iFileNumber, "---------------------------------------------------------------------")
-            PrintLine(iFileNumber, "Partition size:                    " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iCount).VolumeSize * 10000) & " bytes")
+            PrintLine(iFileNumber, "Partition size:                    " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iCount).VolumeSize) & " bytes")
             PrintLine(iFileNumber, "Volume name:                       " & gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).VolumeName)
-            PrintLine(iFileNumber, "Volume size:                       " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).DataSize * 10000) & " bytes")
-            PrintLine(iFileNumber, "Free volume space:                 " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).FreeSize * 10000) & " bytes")
+            PrintLine(iFileNumber, "Volume size:                       " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).DataSize) & " bytes")
+            PrintLine(iFileNumber, "Free volume space:                 " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).FreeSize) & " bytes")
             PrintLine(iFileNumber, "Volume format:                     " & CStr(gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(iCount).Format))
             PrintLine(iFileNumber, "")
         Next iCount

@@ -546,9 +546,8 @@ Partial Friend Class FormMain
             'Calculate the maximum available free space on the disk
             Dim FreeUnpartitionedSpace As Long = FreeUnpartionedDiskSpace(-1)
 
-            ' Requires FreeUnpartitionedSpace * 10000 to exceed 524288, i.e. free space above
-            ' 52.4288, so at least 53.
-            If FreeUnpartitionedSpace * 10000 > 524288 Then
+            ' Requires more than SMALLES_ALLOWED_PARTITION_SIZE (512 KB) of free space.
+            If FreeUnpartitionedSpace > SMALLES_ALLOWED_PARTITION_SIZE Then
 
                 'Automatically add an additional partition
                 Dim NewPartitionNr As Integer

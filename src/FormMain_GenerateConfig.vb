@@ -19,15 +19,15 @@ Partial Friend Class FormMain
       ' CShort turns the enum value into the array index; a value outside the bounds of
       ' gEOIActions raises an exception that the Catch below rewraps.
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).Name = _
-        gLocalize.GetString("ActionInstallBrWindowsCE")
+        gLocalize.GetString("ActionInstallIxneZaCE")
       ' Each action's OS string matches the Name of one entry in ConfigureAllOS character for
       ' character ("MS-DOS", "EMPTY" and so on); keep both sides identical when renaming either.
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).OS = _
         "DALVIRO Windows CE 5.0/6.0"
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).Description = _
-        gLocalize.GetString("ActionInstallBrWindowsCEDescr")
+        gLocalize.GetString("ActionInstallIxneZaCEDescr")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).OSFilesDescription = _
-        gLocalize.GetString("ActionInstallBrWindowsCEOSText")
+        gLocalize.GetString("ActionInstallIxneZaCEOSText")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).BIOSUpdateSupport = False
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
@@ -61,13 +61,13 @@ Partial Friend Class FormMain
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).ExtendedAction = True
 
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).Name = _
-        gLocalize.GetString("ActionInstallBrWindowsXPE")
+        gLocalize.GetString("ActionInstallIxneZaXPE")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).OS = _
         "Microsoft Windows XP Embedded"
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).Description = _
-        gLocalize.GetString("ActionInstallBrWindowsXPEDescr")
+        gLocalize.GetString("ActionInstallIxneZaXPEDescr")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).OSFilesDescription = _
-        gLocalize.GetString("ActionInstallBrWindowsXPEOSText")
+        gLocalize.GetString("ActionInstallIxneZaXPEOSText")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).BIOSUpdateSupport = False
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
@@ -80,13 +80,13 @@ Partial Friend Class FormMain
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).ExtendedAction = False
 
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).Name = _
-        gLocalize.GetString("ActionInstallBrWindowsXPESec")
+        gLocalize.GetString("ActionInstallIxneZaXPESec")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).OS = _
         "Microsoft Windows XP Embedded"
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).Description = _
-        gLocalize.GetString("ActionInstallBrWindowsXPESecDescr")
+        gLocalize.GetString("ActionInstallIxneZaXPESecDescr")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).OSFilesDescription = _
-        gLocalize.GetString("ActionInstallBrWindowsXPESecOSText")
+        gLocalize.GetString("ActionInstallIxneZaXPESecOSText")
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).BIOSUpdateSupport = False
       gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
