@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.Reflection
+Imports System.Windows.Forms
 
 ''' <summary>
 ''' A temporary drives folder that SELNEDOR_DRIVES names for one test, with drive files in it.
@@ -30,6 +31,60 @@ Public Class TempDrives
         Return folderName
     End Function
 
+    ''' <summary>
+    ''' Partitions drive number with one FAT volume VOLUMEi per size in bytes, as the install's
+    ''' presets do, and closes it.
+    ''' </summary>
+    Public Sub FormatDrive(number As Integer, ParamArray sizes() As Long)
+        For i = 0 To sizes.Length - 1
+            DI_PresetPartitionSize(i, sizes(i))
+            DI_PresetVolumePartition(i, 0)
+            DI_PresetVolumeName(i, "VOLUME" & i)
+            DI_PresetVolumeFatConf(i, True, False, False, 0, 0, 0)
+        Next
+        DI_PresetPartitionSize(sizes.Length, 0)
+        DI_PresetVolumeName(sizes.Length, "END")
+        DI_SetDiskGeometry(0, 0, 512)
+        Assert.Equal(0, DI_CreateDiskImage(number, True, New FileInfo(Path.Combine(Folder, "drive" & number & ".img")).Length, 1))
+        DI_CloseDiskImage()
+    End Sub
+
+    ''' <summary>Writes text into the file volumePath (absolute) of a volume of disk number.</summary>
+    Public Sub WriteVolumeFile(number As Integer, volume As Integer, volumePath As String, text As String)
+        Dim hostFile = Path.Combine(Folder, Guid.NewGuid().ToString("N"))
+        File.WriteAllText(hostFile, text)
+        Assert.Equal(0, DI_OpenDiskImage(number, True, True))
+        Assert.Equal(0, DI_CopyFileToVolume(volume, hostFile, volumePath, True))
+        DI_CloseDiskImage()
+        File.Delete(hostFile)
+    End Sub
+
+    ''' <summary>The text of the file volumePath (absolute) of a volume of disk number.</summary>
+    Public Function ReadVolumeFile(number As Integer, volume As Integer, volumePath As String) As String
+        Dim hostFile = Path.Combine(Folder, Guid.NewGuid().ToString("N"))
+        Assert.Equal(0, DI_OpenDiskImage(number, True, True))
+        Assert.Equal(0, DI_CopyFileFromVolume(volume, hostFile, volumePath, True))
+        DI_CloseDiskImage()
+        File.SetAttributes(hostFile, FileAttributes.Normal)
+        ReadVolumeFile = File.ReadAllText(hostFile)
+        File.Delete(hostFile)
+    End Function
+
+    ''' <summary>The names in folder directory of a volume of disk number, sorted.</summary>
+    Public Function ListVolume(number As Integer, volume As Integer, directory As String) As String()
+        Dim names As New List(Of String), name As String = "", attributes As Integer
+        Assert.Equal(0, DI_OpenDiskImage(number, True, True))
+        Assert.Equal(0, DI_SetCurrentVolumeDir(volume, directory))
+        Dim rc = DI_FindNextVolumeDirEntry(volume, True, 128, name, attributes)
+        Do While rc = 0
+            names.Add(name)
+            rc = DI_FindNextVolumeDirEntry(volume, False, 128, name, attributes)
+        Loop
+        DI_CloseDiskImage()
+        names.Sort(StringComparer.OrdinalIgnoreCase)
+        Return names.ToArray()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         DI_CloseDiskImage()
         Environment.SetEnvironmentVariable("SELNEDOR_DRIVES", mPrevious)
@@ -57,6 +112,25 @@ Friend Module ProgramRunner
         Dim form As New FormMain()
         CallPrivate(form, "frmMain_Load", form, EventArgs.Empty)
         Return form
+    End Function
+
+    ''' <summary>
+    ''' Runs action on this thread, answering each message box that it shows with answer, and
+    ''' returns the texts of those message boxes.
+    ''' </summary>
+    Public Function AnswerMessageBoxes(action As Action, Optional answer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texts As New List(Of String)
+        Using watch As New Timer With {.Interval = 50}
+            AddHandler watch.Tick, Sub()
+                                       For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().FullName = "System.Windows.Forms.MessageBox+MessageBoxForm").ToList()
+                                           texts.Add(CStr(box.GetType().GetField("msgbox_text", Flags).GetValue(box)))
+                                           box.DialogResult = answer
+                                       Next
+                                   End Sub
+            watch.Start()
+            action()
+        End Using
+        Return texts
     End Function
 
     ''' <summary>
