@@ -13,11 +13,12 @@ Public Class FileAndFolderHelper
     ''' </summary>
     Public Function FolderName(ByVal fullPath As String)
         'Return the folder name part of a fully qualified path
+        fullPath = fullPath.Replace("/"c, "\"c)
         If Not fullPath.EndsWith("\") Then
             fullPath = fullPath & "\"
         End If
-        Dim LastSeparator As Integer = InStrRev(fullPath, System.IO.Path.DirectorySeparatorChar) - 1
-        Dim PreviousSeparator As Integer = InStrRev(fullPath, System.IO.Path.DirectorySeparatorChar, LastSeparator) + 1
+        Dim LastSeparator As Integer = InStrRev(fullPath, "\") - 1
+        Dim PreviousSeparator As Integer = InStrRev(fullPath, "\", LastSeparator) + 1
         Return Mid(fullPath, PreviousSeparator, LastSeparator - PreviousSeparator + 1)
     End Function
 
@@ -32,7 +33,7 @@ Public Class FileAndFolderHelper
             Dim length As Integer = Len(folder)
             folder = Left(folder, length - 1)
         End If
-        Dim LastSeparator As Integer = InStrRev(folder, System.IO.Path.DirectorySeparatorChar) - 1
+        Dim LastSeparator As Integer = InStrRev(folder, "\") - 1
         If LastSeparator <= 0 Then
             Return "\"
         Else

@@ -303,6 +303,10 @@ Partial Class FormDeviceExplorer
         Me.TableLayoutPanel.Controls.Add(Me.StatusStrip, 0, 3)
         Me.TableLayoutPanel.Controls.Add(Me.SplitContainer, 0, 2)
         Me.TableLayoutPanel.Controls.Add(Me.TextBoxAddress, 0, 1)
+        Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
+        Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
+        Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel.Font = Nothing
         Me.HelpProvider1.SetHelpKeyword(Me.TableLayoutPanel, Nothing)
         Me.HelpProvider1.SetHelpNavigator(Me.TableLayoutPanel, CType(resources.GetObject("TableLayoutPanel.HelpNavigator"), System.Windows.Forms.HelpNavigator))

@@ -7,14 +7,6 @@ Public Class FormDeviceExplorer
 
 #Region " Private Properties "
 
-    <Runtime.InteropServices.StructLayout(Runtime.InteropServices.LayoutKind.Sequential)> Private Structure SHFILEINFO
-        Public hIcon As IntPtr ' : icon 
-        Public iIcon As Integer ' : icoIndex 
-        Public dwAttributes As Integer ' : SFGAO_ flags
-        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=260)> Public szDisplayName As String
-        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=80)> Public szTypeName As String
-    End Structure
-
     Private Structure ThreadArgsCopyFiles
         Public DiskNum As Integer
         Public ImageFileName As String
@@ -38,12 +30,6 @@ Public Class FormDeviceExplorer
         Public FileName As String
     End Structure
 
-    Private Declare Function SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
-
-
-    Private Const SHGFI_ICON As Integer = &H100 ' : get icon 
-    Private Const SHGFI_SMALLICON As Integer = &H1 ' : get small icon
-    Private Const SHGFI_LARGEICON As Integer = &H0 ' : get large icon
     Private Const DEVICE_ROOT_NODE As String = "DEVICE_ROOT_NODE"
     Private Const DEVICE_ROOT_TAG As Integer = -1
     Private Const PARTITION_TYPE_NOT_SUPPORTED As Integer = -2
@@ -207,12 +193,9 @@ Public Class FormDeviceExplorer
                         'create an empty file just to query the icon
                         fs = File.Create(filePath)
                         fs.Close()
-                        'Initialise the shfi structure and get the icon of the tempfile
-                        Dim shinfo As New SHFILEINFO()
-                        Dim retVal As IntPtr
-                        retVal = SHGetFileInfo(filePath, 0, shinfo, Runtime.InteropServices.Marshal.SizeOf(shinfo), SHGFI_ICON Or SHGFI_SMALLICON)
+                        'Get the icon of the file type from the tempfile
                         Dim myIcon As System.Drawing.Icon
-                        myIcon = System.Drawing.Icon.FromHandle(shinfo.hIcon)
+                        myIcon = System.Drawing.Icon.ExtractAssociatedIcon(filePath)
                         'Add the file icon to the list of pictures
                         ImageListFileIcons.Images.Add(myIcon)
                         'Add the file entry together with the information
@@ -294,15 +277,15 @@ Public Class FormDeviceExplorer
     ''' <summary>
     ''' Both paths go through GetFullPath first, so ".." segments are resolved before they are
     ''' compared. For example, base "C:\Out" with candidate "C:\Out\..\Other\f" becomes
-    ''' "C:\Other\f", which is outside. Trailing backslashes are trimmed, so "C:\Out\" equals
-    ''' "C:\Out". The appended "\" in StartsWith stops "C:\Outer" from matching "C:\Out". A path
-    ''' equal to the base counts as inside, and case is ignored.
+    ''' "C:\Other\f", which is outside. Trailing separators are trimmed, so "C:\Out\" equals
+    ''' "C:\Out". The appended separator in StartsWith stops "C:\Outer" from matching "C:\Out". A
+    ''' path equal to the base counts as inside, and case is ignored.
     ''' </summary>
     Private Shared Function IsPathInsideFolder(ByVal baseFolder As String, ByVal candidatePath As String) As Boolean
-        Dim fullBase As String = Path.GetFullPath(baseFolder).TrimEnd("\"c)
-        Dim fullCandidate As String = Path.GetFullPath(candidatePath).TrimEnd("\"c)
+        Dim fullBase As String = Path.GetFullPath(baseFolder).TrimEnd("\"c, Path.DirectorySeparatorChar)
+        Dim fullCandidate As String = Path.GetFullPath(candidatePath).TrimEnd("\"c, Path.DirectorySeparatorChar)
         Return fullCandidate.Equals(fullBase, StringComparison.OrdinalIgnoreCase) OrElse _
-            fullCandidate.StartsWith(fullBase & "\", StringComparison.OrdinalIgnoreCase)
+            fullCandidate.StartsWith(fullBase & Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase)
     End Function
 
     ''' <summary>
@@ -517,7 +500,10 @@ Public Class FormDeviceExplorer
                 If ResultRc <> 0 Then
                     Throw New ApplicationException(gLocalize.GetString("CanNotDeleteFolder"))
                 End If
-                ActivateTreeViewNode(mSelectedDirectoryNode.Parent)
+                ' Selecting the parent activates it (AfterSelect) before its refresh removes the
+                ' deleted node, which would otherwise make the tree select and activate another one.
+                TreeView.SelectedNode = mSelectedDirectoryNode.Parent
+                SetModifiedFlag()
             Else
                 If ListView.SelectedItems.Count > 0 Then
                     Dim msgResult As MsgBoxResult
@@ -552,8 +538,8 @@ Public Class FormDeviceExplorer
                             End If
                         Next
                         ActivateTreeViewNode(mSelectedDirectoryNode)
+                        SetModifiedFlag()
                     End If
-                    SetModifiedFlag()
                 Else
                     Throw New ApplicationException(gLocalize.GetString("NothingSelected"))
                 End If
@@ -587,6 +573,7 @@ Public Class FormDeviceExplorer
             ContextMenuItemOpen.Enabled = showOpen
             ContextMenuItemEdit.Enabled = showEdit
             ContextMenuItemEditWithNotepad.Enabled = showEdit
+            ContextMenuItemEditWithOpen.Enabled = showEdit
             ToolStripButtonCopyFromVolume.Visible = showCopyToHardDisk
             ToolStripButtonCopyFileToVolume.Visible = showCopyToVolume
         Else
@@ -601,6 +588,7 @@ Public Class FormDeviceExplorer
             ContextMenuItemOpen.Enabled = showOpen
             ContextMenuItemEdit.Enabled = False
             ContextMenuItemEditWithNotepad.Enabled = False
+            ContextMenuItemEditWithOpen.Enabled = False
         End If
     End Sub
 
@@ -914,6 +902,8 @@ Public Class FormDeviceExplorer
             GUIConfigureContextMenu(False, False, False, False, False, "", False, False)
 
         Else
+            ' A view-only session before may have left it disabled on this reused form.
+            ToolStripButtonCopyFromVolume.Enabled = True
             ToolStripButtonCopyFromVolume.Visible = True
             ToolStripButtonSaveDiskImage.Visible = True
             ToolStripDropDownButtonOrganize.Visible = True
@@ -941,8 +931,8 @@ Public Class FormDeviceExplorer
             ' GetTempPath ends with "\", so this names a new randomly named subfolder of the temp
             ' folder.
             mWorkingFolder = Path.GetTempPath & Path.GetRandomFileName
-            If mWorkingFolder.EndsWith("\") = False Then
-                mWorkingFolder = mWorkingFolder + "\"
+            If mWorkingFolder.EndsWith(Path.DirectorySeparatorChar) = False Then
+                mWorkingFolder = mWorkingFolder + Path.DirectorySeparatorChar
             End If
             If Directory.Exists(mWorkingFolder) = True Then
                 Directory.Delete(mWorkingFolder, True)
@@ -987,7 +977,7 @@ Public Class FormDeviceExplorer
         Try
             Select Case e.KeyCode
                 Case Keys.Delete
-                    DeleteFileOrFolder()
+                    If ContextMenuItemDelete.Enabled Then DeleteFileOrFolder()
                 Case Keys.Enter
                     RunListViewDoubleClickAction()
             End Select
@@ -1049,6 +1039,8 @@ Public Class FormDeviceExplorer
     Private Sub ActivateListViewItem()
         Try
             TreeView.SelectedNode = Nothing
+            ' A node moved onto a folder item by an earlier click goes back to the shown folder.
+            If mSelectedDirectoryNode IsNot Nothing AndAlso NodeGetDirectory(mSelectedDirectoryNode).TrimEnd("\"c) & "\" <> mSelectedDirectory Then mSelectedDirectoryNode = mSelectedDirectoryNode.Parent
             If ListView.SelectedItems.Count = 1 Then
                 ' Tag 128 marks file items created by RefreshFiles; folders carry FILE_ATTRIBUTE_DIRECTORY.
                 If ListView.SelectedItems.Item(0).Tag = 128 Then
@@ -1180,6 +1172,8 @@ Public Class FormDeviceExplorer
                 FormProgressDeviceAccess.ThreadArgument = threadArgs
                 FormProgressDeviceAccess.ShowDialog(Me)
             End With
+            ' A failed or cancelled save leaves the image marked modified.
+            If FormProgressDeviceAccess.ProgressError <> FormProgressDeviceAccess.ProgressErrorType.Success Then Exit Sub
             ' Removes the "*" added by SetModifiedFlag. For example, "Image*" of length 6 becomes
             ' Mid(text, 1, 5) = "Image".
             If Me.Text.EndsWith("*") = True Then
@@ -1219,6 +1213,7 @@ Public Class FormDeviceExplorer
                 If rc <> 0 Then
                     Throw New ApplicationException(gLocalize.GetString("CannotCreateNewFolder"))
                 End If
+                SetModifiedFlag()
             End If
             ' Each refresh opens and closes the image itself; the Finally below closes it once
             ' more.
@@ -1230,7 +1225,6 @@ Public Class FormDeviceExplorer
                     node.EnsureVisible()
                 End If
             Next
-            SetModifiedFlag()
         Finally
             DI_CloseDiskImage()
         End Try
@@ -1677,7 +1671,16 @@ Public Class FormDeviceExplorer
             FormProgressDeviceAccess.ThreadArgument = threadArgsTemp
             FormProgressDeviceAccess.ShowDialog(Me)
         Else
-            BackgroundWorkerCopyFoldersToHardDiskEx.RunWorkerAsync(threadArgsTemp)
+            ' Without the dialog (the size-adapting restore, on its own worker thread) the copy
+            ' runs on this thread: its completion must see this thread's FormProgressDeviceAccess,
+            ' where Mono would post it to the UI thread and close the visible dialog.
+            Dim work As New System.ComponentModel.DoWorkEventArgs(threadArgsTemp), failure As Exception = Nothing
+            Try
+                BackgroundWorkerCopyFilesFromVolumeToHardDrive_DoWork(BackgroundWorkerCopyFoldersToHardDiskEx, work)
+            Catch ex As Exception
+                failure = ex
+            End Try
+            BackgroundWorkerCopyFilesFromVolumeToHardDrive_RunWorkerCompleted(BackgroundWorkerCopyFoldersToHardDiskEx, New System.ComponentModel.RunWorkerCompletedEventArgs(Nothing, failure, work.Cancel))
         End If
         ' Other UI events, such as menu clicks, are processed while this loop waits for the
         ' worker.
@@ -1881,8 +1884,8 @@ Public Class FormDeviceExplorer
 
 
     ''' <summary>
-    ''' Exceptions are caught and shown inside this handler, so RunWorkerCompleted sees e.Error as
-    ''' Nothing for a failed copy as well. The image is closed in Finally on every path.
+    ''' A failure ends the worker with e.Error set, and RunWorkerCompleted shows its message. The
+    ''' image is closed in Finally on every path.
     ''' </summary>
     Private Sub BackgroundWorkerCopyFileToVolume_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerCopyFileToVolume.DoWork
         Dim threadHelper As New ThreadHelper
@@ -1920,8 +1923,6 @@ Public Class FormDeviceExplorer
                 Throw New ApplicationException(gLocalize.GetString("CanNotCopyFile") & "Error:" & Rc)
             End If
 
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
         Finally
             DI_CloseDiskImage()
         End Try
@@ -1938,10 +1939,9 @@ Public Class FormDeviceExplorer
     End Sub
 
     ''' <summary>
-    ''' Marks the image modified and reloads the list whatever the outcome.
+    ''' Reloads the list whatever the outcome and marks the image modified after a copy.
     ''' </summary>
     Private Sub BackgroundWorkerCopyFileToVolume_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerCopyFileToVolume.RunWorkerCompleted
-        SetModifiedFlag()
         RefreshFiles(mSelectedDirectoryNode)
         FormProgressDeviceAccess.SingleProgressWatchStop()
         FormProgressDeviceAccess.ProgressBarCompleteProgress.Value = FormProgressDeviceAccess.ProgressBarCompleteProgress.Maximum
@@ -1951,9 +1951,10 @@ Public Class FormDeviceExplorer
         ElseIf Not (e.Error Is Nothing) Then
             FormProgressDeviceAccess.ProgressError = FormProgressDeviceAccess.ProgressErrorType.ErrorOccured
             DI_CloseDiskImage()
-            MsgBox(gLocalize.GetString("CanNotCopyFile"), MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
         Else
             FormProgressDeviceAccess.ProgressError = FormProgressDeviceAccess.ProgressErrorType.Success
+            SetModifiedFlag()
         End If
         If FormProgressDeviceAccess.Visible = True Then
             FormProgressDeviceAccess.Close()
@@ -2004,8 +2005,8 @@ Public Class FormDeviceExplorer
     End Sub
 
     ''' <summary>
-    ''' Unlike the copy workers, this handler does not set ProgressError, and it always closes the
-    ''' progress form.
+    ''' Sets ProgressError only for a successful save, which SaveDiskImageAs reads, and always
+    ''' closes the progress form.
     ''' </summary>
     Private Sub BackgroundWorkerSaveDiskImage_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerSaveDiskImage.RunWorkerCompleted
         FormProgressDeviceAccess.SingleProgressWatchStop()
@@ -2016,6 +2017,7 @@ Public Class FormDeviceExplorer
             DI_CloseDiskImage()
             MsgBox(gLocalize.GetString("CanNotSaveDiskImage"), MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
         Else
+            FormProgressDeviceAccess.ProgressError = FormProgressDeviceAccess.ProgressErrorType.Success
             MsgBox(gLocalize.GetString("DiskImageSavesSuccessFully"), MsgBoxStyle.Information, gLocalize.GetString("AppName"))
         End If
         FormProgressDeviceAccess.Close()
@@ -2037,7 +2039,11 @@ Public Class FormDeviceExplorer
             startFormular.WorkingFolder = mWorkingFolder
             startFormular.DiskNum = mDiskNum
             startFormular.StartMethod = startMethod
-            startFormular.ShowDialog(Me)
+            ' OK means an edited file was written back to the volume.
+            If startFormular.ShowDialog(Me) = DialogResult.OK Then
+                SetModifiedFlag()
+                RefreshFiles(mSelectedDirectoryNode)
+            End If
         Else
             MsgBox(gLocalize.GetString("SelectOnlyOneFile"), MsgBoxStyle.Information, gLocalize.GetString("AppName"))
         End If

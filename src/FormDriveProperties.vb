@@ -137,15 +137,14 @@ Friend Class FormDriveProperties
 
             intDriveNumber = GlobalSelectedDriveNumber
 
-            ' The panels are enabled here directly because setting Checked to False does not check
-            ' the automatic button. The designer has already checked it, so no CheckedChanged
-            ' event follows.
+            ' The panels are enabled here directly, as no CheckedChanged event follows when the
+            ' button is already checked from an earlier show.
             If gDriveInformationTable(intDriveNumber).DiskGeometry.bManualGeometrie = True Then
                 RadioButtonManualDiskGeometry.Checked = True
                 PanelAutomaticDiskGeometry.Enabled = False
                 PanelManualDiskGeometry.Enabled = True
             Else
-                RadioButtonManualDiskGeometry.Checked = False
+                RadioButtonAutomaticDiskGeometry.Checked = True
                 PanelAutomaticDiskGeometry.Enabled = True
                 PanelManualDiskGeometry.Enabled = False
             End If
@@ -314,4 +313,15 @@ L0:
         SetGeometry()
 
     End Sub
+
+    ''' <summary>
+    ''' F1 opens the help file that the HelpProvider names: Mono's HelpProvider opens none.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData = Keys.F1 Then
+            Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 End Class

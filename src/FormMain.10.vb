@@ -129,6 +129,11 @@ Partial Class FormMain
                 While BackgroundWorkerRefreshDriveList.IsBusy
                     My.Application.DoEvents()
                 End While
+
+                ' The cancelled refresh has emptied the list, and its dialog stays open until this
+                ' tick returns: the next tick refreshes anew.
+                TimerStartDriveListRefresh.Start()
+                Exit Sub
             End If
 
             'do not refresh list, if form is disabled, or if form is not visible, or if another background worker runs

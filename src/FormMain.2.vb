@@ -151,10 +151,9 @@ CreateStartDat_err:
 		Try
 
 
-			TmpFileName = System.IO.Path.GetTempFileName
-
 			'Create new temp file for image id
 			If gUserDefinedOSConfig.ImageIDEnabled Then
+				TmpFileName = System.IO.Path.GetTempFileName
 
 				hFile = FreeFile()
 				FileOpen(hFile, TmpFileName, OpenMode.Output)
@@ -229,7 +228,7 @@ CreateStartDat_err:
 			If ComboBoxActions.Text = "" Then Throw New ApplicationException(gLocalize.GetString("NoOSDefined"))
 			action = GetSelectedAction()
 
-			If GlobalSelectedDriveNumber = -1 Then Throw New ApplicationException("NoDriveSelected")
+			If GlobalSelectedDriveNumber = -1 Then Throw New ApplicationException(gLocalize.GetString("NoDriveSelected"))
 
 			If action.InstallOS And (ComboBoxOperatingSystemFiles.Text = "") Then Throw New IO.DirectoryNotFoundException(gLocalize.GetString("MissingOSFiles"))
 
@@ -252,19 +251,19 @@ CreateStartDat_err:
 						' Reserved space is a percentage of the disk. Example: DiskSize 1,000,000
 						' with 10 reserves 100,000, so partition 0 gets 900,000.
 						FreeHDDPercent = CLng((gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize / 100) * OSDefinition.RemainingFreeSpaceOnDisk)
-						If FreeHDDPercent > .DiskSize Then Throw New ApplicationException("DeviceToSmallForSelectedOS")
+						If FreeHDDPercent > .DiskSize Then Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
 						.Partitions(0).PartitionSize = .DiskSize - FreeHDDPercent
+					Else
+						' With no reservation the single partition fills the whole disk.
+						.Partitions(0).PartitionSize = .DiskSize
 					End If
-					' With no reservation, a zero size means the single partition fills the whole
-					' disk.
-					If .Partitions(0).PartitionSize = 0 Then .Partitions(0).PartitionSize = .DiskSize
 				Else ' Partition 1 Size + OS Size
 
 					If OSDefinition.CalculateMinPart1Size Then
 						.Partitions(0).PartitionSize = CalculateMinSizeFirstPartition()
 					Else
 						If OSDefinition.MinSizeFirstPartition > .DiskSize Then 'Enough space?
-							Throw New ApplicationException("DeviceToSmallForSelectedOS")
+							Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
 						Else
 							.Partitions(0).PartitionSize = OSDefinition.MinSizeFirstPartition
 						End If

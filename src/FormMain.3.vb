@@ -95,9 +95,8 @@ Partial Friend Class FormMain
         Dim VolumeName As String = ""
 
         If DI_GetVolumeInfo(0, format, VolumeName, DataSize, FreeSize) = 0 Then
-            ' True when FreeSize * 10000 is below 1048576, so any FreeSize of 104 or less
-            ' returns 1.
-            If FreeSize * 10000 < 1048576 Then
+            ' Less than 1 MB (1048576 bytes) free returns 1.
+            If FreeSize < 1048576 Then
                 Return 1
             Else
                 Return 0
@@ -114,8 +113,8 @@ Error_Handler:
         Try
             'Check if Volume was selected
             If Me.ListViewPartitions.FocusedItem Is Nothing Then Throw New ApplicationException(gLocalize.GetString("NoPartitionSelected"))
-            ' The partition comes from the global drive and partition indices; the focused
-            ' item is only checked for being present.
+            ' The focused item is the partition shown, whether chosen by mouse or keyboard.
+            GlobalSelectedPartition = Me.ListViewPartitions.FocusedItem.Index
             Dim partitionType As Integer = gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(GlobalSelectedPartition).PartitionType
             Dim CreateVolume As Boolean = gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(GlobalSelectedPartition).CreateVolume
 
@@ -488,6 +487,9 @@ Error_Handler:
 
             'Load recently used path
             LoadAllRecentlyUsedOSPathes()
+
+            'Advanced mode starts with the default NK.BIN compression of the options
+            CheckBoxCompressImage.Checked = My.Settings.WinCeDefaultCompression
 
             'Generate List of all available Actions
             Call AddEOIActions(ComboBoxActions)

@@ -525,6 +525,17 @@ ErrShowFixedDrives:
         OpenOnlineHelp(0)
     End Sub
 
+    ''' <summary>
+    ''' F1 opens the help as Help > Contents does: Mono's HelpProvider opens no help file.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData = Keys.F1 Then
+            OpenOnlineHelp(0)
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Public Sub MNU_OPTIONS_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MNU_OPTIONS.Click
 
         'Save Values in Settings

@@ -34,6 +34,9 @@ Partial Friend Class FormMain
             ElseIf Not File.Exists(fileName) Then
                 Throw New FileNotFoundException(gLocalize.GetString("DiskImageNotFound1") & " " & fileName & " " & gLocalize.GetString("DiskImageNotFound2"), fileName)
             End If
+            ' Cancel closes the progress dialog before the worker ends: no result of an earlier
+            ' extraction may count for this one.
+            FormDeviceExplorer.IsExtractedFileValid = False
             With FormProgressDeviceAccess
                 .Caption = gLocalize.GetString("ExtractImageFileCaption")
                 .BackgroundWorker = Me.BackgroundWorkerExtractDiskImage

@@ -267,7 +267,7 @@ Partial Class FormMain
             If Not osFolder.EndsWith("\") Then osFolder += "\"
             If Not backupFolder.EndsWith("\") Then backupFolder += "\"
             nkBINFile = osFolder & "NK.BIN"
-            tNKBINFileTemp = IO.Path.GetTempFileName
+            tNKBINFileTemp = IO.Path.GetTempPath & IO.Path.GetRandomFileName
             If NeedToCompress(selectedAction) = True Then
                 'Backup original - and take care about attributes
                 CreateBackup(nkBINFile, backupFolder)
@@ -376,7 +376,7 @@ Partial Class FormMain
             End If
             tempFolderUsed = True
         ElseIf Directory.Exists(osFolder) = False Then
-            Return CStr(2)
+            Throw New ApplicationException(gLocalize.GetString("MissingOSFiles"))
         Else 'Do nothing! Not an PATH with files or ZIP archive file. 
             tempFolderUsed = False
         End If
@@ -642,9 +642,9 @@ Partial Class FormMain
 #End Region
 
 #Region "BIOS immage file"
-    Private Function IsBIOSUpdateAvailable() As Boolean
+    Private Function IsBIOSUpdateAvailable(ByVal selectedAction As eoiAction) As Boolean
         Try
-            If GetSelectedAction().BIOSUpdateSupport = True And File.Exists(gUserDefinedOSConfig.BIOSUpdateFile) Then
+            If selectedAction.BIOSUpdateSupport = True And File.Exists(gUserDefinedOSConfig.BIOSUpdateFile) Then
                 Return True
             Else
                 Return False

@@ -49,31 +49,6 @@ Partial Friend Class FormMain
             'Extract the ZIP File in the temp directory
             ExtractZIPFile(gUserDefinedOSConfig.BIOSUpdateFile, SourceFolder, True)
 
-            'If there is a relativ path, then modify the source folder
-            If mRelPathOSFiles <> vbNullString Then
-
-                Dim TempSourceFolder As String
-                TempSourceFolder = IO.Path.GetTempPath & IO.Path.GetRandomFileName()
-
-                If Not IO.Directory.Exists(TempSourceFolder) Then IO.Directory.CreateDirectory(TempSourceFolder)
-
-                'Now add the relative path
-                Dim TemporarySourceFolder As String = SourceFolder & "\" & Mid(mRelPathOSFiles, 1, Len(mRelPathOSFiles) - 1) & "\"
-                TempSourceFolder = TempSourceFolder & "\"
-
-                'Move the subfolder to the top level temp folder
-                cKillDir.MoveFolder(TemporarySourceFolder, TempSourceFolder)
-
-                'Delete the directory that contains the subfolder and now the source folder is that top level folder
-                cKillDir.KillFolder(SourceFolder, True)
-
-                'Change the source folder to the new temporary folder
-                SourceFolder = TempSourceFolder
-
-            Else
-                SourceFolder = SourceFolder
-            End If
-
             'Add a trailing backslash to the source folder name
             If Not SourceFolder.EndsWith("\") Then
                 SourceFolder = SourceFolder & "\"
@@ -498,8 +473,8 @@ Partial Friend Class FormMain
             FormProgressRefreshDriveList.Enabled = True
             FormProgressRefreshDriveList.Close()
 
-            'Enable the toolbar
-            If TreeView.Nodes.Count > 1 Then
+            'Enable the toolbar when the workspace node holds at least one drive
+            If TreeView.GetNodeCount(True) > 1 Then
                 Me.EnableDisableControls(True)
             Else
                 Me.EnableDisableControls(False)
@@ -600,11 +575,14 @@ Partial Friend Class FormMain
         If gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt > 0 Then
 
             ' Every field of the last slot is zeroed before the count drops, so a partition added
-            ' later into this slot starts with no sizes, type or name.
+            ' later into this slot starts with no sizes, type, name, hidden flag or application data.
             Dim LastPartitionNr As Integer = gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt - 1
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).PartitionSize = 0
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).VolumeSize = 0
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).PartitionType = 0
+            gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).Hidden = False
+            gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).ApplicationDataSourceFolder = ""
+            gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).ApplicationDataTargetFolder = ""
 
             gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(LastPartitionNr).DataSize = 0
             gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(LastPartitionNr).FreeSize = 0

@@ -334,7 +334,7 @@ Partial Class FormMain
             If objThreadHelper.ThreadHelperCheckForCancel(sender, e) Then Return
         End If
 
-        If IsBIOSUpdateAvailable() Then
+        If IsBIOSUpdateAvailable(selectedAction) Then
             progressOffset += 100
             bw.ReportProgress(progressOffset, "InstallBIOSUpdate")
             DI_ProgressFuncReset()

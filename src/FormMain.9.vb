@@ -159,7 +159,10 @@ Partial Friend Class FormMain
         ' gets its image size plus the card space the image does not use. Example: card
         ' 4,000,000,000 bytes, image 1,000,000,000, last partition 700,000,000 gives
         ' 3,700,000,000.
-        gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (unusedSpaceAfterImageSize - imageDiskInfo.DiskSize)
+        ' An image without partitions has no last partition.
+        If imageDiskInfo.PartitionCnt > 0 Then
+            gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (unusedSpaceAfterImageSize - imageDiskInfo.DiskSize)
+        End If
 
         ' The OS source is partition 0's folder under extractedImageFolder.
         gUserDefinedOSConfig.OSDirectoryOrZIP = gDriveInformationTable(selectedDriveNumber).Partitions(0).ApplicationDataSourceFolder

@@ -459,7 +459,7 @@ Partial Friend Class FormMain
         .CheckPathExists = True
         .DefaultExt = "dat"
         ' An empty text leaves the dialog at its default starting folder.
-        .InitialDirectory = TextBoxSETTINGSREG.Text
+        .InitialDirectory = TextBoxStartDatPath.Text
         .Title = gLocalize.GetString("SelectSTARTDAT")
         .Filter = "START.DAT (*.dat)|*.dat"
         ' Cancelling keeps the current START.DAT path; CheckFileExists makes sure the returned

@@ -161,4 +161,15 @@ Friend Class FormOptions
             End
         End If
     End Sub
+
+    ''' <summary>
+    ''' F1 opens the help file that the HelpProvider names: Mono's HelpProvider opens none.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        If keyData = Keys.F1 Then
+            Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 End Class

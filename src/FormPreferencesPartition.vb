@@ -227,7 +227,7 @@ exithere:
       With oFolderDialog
         .RootFolder = Environment.SpecialFolder.Desktop
         .ShowNewFolderButton = False
-        .SelectedPath = TextBoxApplicationDataOnLocalHardDrive.Text
+        .SelectedPath = TextBoxApplicationDataOnLocalHardDrive.Tag
         .Description = gLocalize.GetString("SelectAppDataPath")
 
         If .ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -9,8 +9,9 @@ Friend Class FormProgressRefreshDriveList
     End Sub
 
     Private Sub frmRefreshTargetDrives_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        ' Clears text left from an earlier scan.
+        ' Clears text and progress left from an earlier scan.
         Me.LabelStatus.Text = ""
+        Me.ProgressBar.Value = 0
         Me.ButtonCancel.Enabled = True
     End Sub
 

@@ -186,6 +186,12 @@ Public Class FormStartFile
                     End If
                 End If
             End If
+            ' Mono on Linux looks xdg-open up for a document but does not start it, so the document
+            ' is handed to xdg-open by name, as the desktop's file associations would take it.
+            If psiprocessStartInfo.Verb <> "" AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then
+                psiprocessStartInfo.Arguments = """" & strDestinationFile & """"
+                psiprocessStartInfo.FileName = "xdg-open"
+            End If
 
             prStartProcess = Process.Start(psiprocessStartInfo)
 
@@ -226,10 +232,10 @@ Public Class FormStartFile
             End If
             ' A cancel during the edit discards the changes even if the file was saved.
             If mCancel Then
-                Me.DialogResult = DialogResult.Cancel
+                e.Result = DialogResult.Cancel
                 Exit Sub
             Else
-                Me.DialogResult = DialogResult.OK
+                e.Result = DialogResult.OK
             End If
             '  Then temporäre Datei wieder auf Laufwerk kopieren
             If File.Exists(strDestinationFile) Then
@@ -293,11 +299,13 @@ Public Class FormStartFile
     End Function
 
     ''' <summary>
-    ''' Runs after DoWork ends in every case, including a cancel or a caught exception.
+    ''' Runs after DoWork ends in every case, including a cancel or a caught exception. An edit
+    ''' that DoWork copies back to the volume closes the dialog with OK.
     ''' </summary>
     Private Sub BackgroundWorkerStartFile_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerStartFile.RunWorkerCompleted
         Try
             DI_CloseDiskImage()
+            If Not e.Cancelled Then Me.DialogResult = e.Result
 
             Close()
         Catch ex As Exception

@@ -6,7 +6,8 @@ Imports ICSharpCode.SharpZipLib.GZip
 
 Public Module BrBinCompress
     ''' <summary>
-    ''' Compresses SourceFile into DestinationFile. Returns 0 on success, 1 on failure.
+    ''' Compresses SourceFile into DestinationFile. Returns 0 on success, 1 on failure (and leaves no
+    ''' DestinationFile).
     ''' </summary>
     Public Function CompressFile(ByVal SourceFile As String, ByVal DestinationFile As String) As Integer
         Try
@@ -15,6 +16,7 @@ Public Module BrBinCompress
             End Using
             Return 0
         Catch ex As Exception
+            If File.Exists(DestinationFile) Then File.Delete(DestinationFile) ' no destination on failure
             Return 1
         End Try
     End Function

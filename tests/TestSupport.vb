@@ -36,6 +36,8 @@ Public Class TempDrives
     ''' presets do, and closes it.
     ''' </summary>
     Public Sub FormatDrive(number As Integer, ParamArray sizes() As Long)
+        ' A progress dialog closed earlier leaves the cancel request of the library set.
+        DI_ProgressFuncReset()
         For i = 0 To sizes.Length - 1
             DI_PresetPartitionSize(i, sizes(i))
             DI_PresetVolumePartition(i, 0)
