@@ -355,6 +355,7 @@ CreateStartDat_err:
 					fafh.KillFolder(strTempZIPFile, True)
 
 					OSFilePath = strTempZIPPath
+					strTempZIPFile = strTempZIPPath
 				Else
 					OSFilePath = strTempZIPFile
 				End If
