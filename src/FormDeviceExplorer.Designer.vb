@@ -306,7 +306,6 @@ Partial Class FormDeviceExplorer
         Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.AutoSize))
         Me.TableLayoutPanel.Font = Nothing
         Me.HelpProvider1.SetHelpKeyword(Me.TableLayoutPanel, Nothing)
         Me.HelpProvider1.SetHelpNavigator(Me.TableLayoutPanel, CType(resources.GetObject("TableLayoutPanel.HelpNavigator"), System.Windows.Forms.HelpNavigator))

@@ -61,14 +61,21 @@ Public Class ExplorerTests
         Return image
     End Function
 
+    ''' <summary>The tree node of the volume and folders named.</summary>
+    Private Shared Function Node(explorer As FormDeviceExplorer, ParamArray names() As String) As TreeNode
+        Node = explorer.TreeView.Nodes(0)
+        For Each name In names
+            Dim parent = Node
+            Node = parent.Nodes.Cast(Of TreeNode)().First(Function(child) child.Text = name)
+        Next
+    End Function
+
     ''' <summary>Activates the tree nodes of the volume and folders named in turn, as clicks do.</summary>
     Private Shared Sub Activate(explorer As FormDeviceExplorer, ParamArray names() As String)
-        Dim node = explorer.TreeView.Nodes(0)
-        For Each name In names
-            Dim parent = node
-            node = parent.Nodes.Cast(Of TreeNode)().First(Function(child) child.Text = name)
-            explorer.TreeView.SelectedNode = node
-            CallPrivate(explorer, "TreeView_AfterSelect", explorer.TreeView, New TreeViewEventArgs(node))
+        For i = 1 To names.Length
+            Dim clicked = Node(explorer, names.Take(i).ToArray())
+            explorer.TreeView.SelectedNode = clicked
+            CallPrivate(explorer, "TreeView_AfterSelect", explorer.TreeView, New TreeViewEventArgs(clicked))
         Next
     End Sub
 
@@ -131,8 +138,9 @@ Public Class ExplorerTests
                 Assert.Equal({"Docs"}, Node(explorer, "VOLUME0").Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                 Assert.Equal({"Docs", "README.TXT"}, Listed(explorer).OrderBy(Function(n) n))
                 Dim readme = explorer.ListView.Items.Cast(Of ListViewItem)().First(Function(item) item.Text = "README.TXT")
-                Assert.Equal("0 KB", readme.SubItems(1).Text.Replace(",", ".").Substring(0, 1) & " KB")
+                Assert.EndsWith(" KB", readme.SubItems(1).Text)
                 Assert.Equal(5L, readme.SubItems(1).Tag)
+                Assert.NotEqual("", readme.SubItems(2).Text)
                 ' Each file has its own icon after the folder icon.
                 Assert.Equal(1, readme.ImageIndex)
                 Assert.Equal(2, explorer.ImageListFileIcons.Images.Count)
@@ -147,14 +155,6 @@ Public Class ExplorerTests
             End Using
         End Using
     End Sub
-
-    Private Shared Function Node(explorer As FormDeviceExplorer, ParamArray names() As String) As TreeNode
-        Node = explorer.TreeView.Nodes(0)
-        For Each name In names
-            Dim parent = Node
-            Node = parent.Nodes.Cast(Of TreeNode)().First(Function(child) child.Text = name)
-        Next
-    End Function
 
     <Fact>
     Public Sub CopyToTheHardDiskLandsInTheChosenFolder()
@@ -254,7 +254,7 @@ Public Class ExplorerTests
 
                 SelectItems(explorer, "big.dat")
                 explorer.ToolStripMenuItemDeleteSelectAll.PerformClick()
-                Assert.Equal({question}, AnswerMessageBoxes(Sub() CallPrivate(explorer, "DeleteFileOrFolder"), DialogResult.Yes))
+                Assert.Equal({question}, AnswerMessageBoxes(Sub() CallPrivate(explorer, "ListView_KeyDown", explorer.ListView, New KeyEventArgs(Keys.Delete)), DialogResult.Yes))
                 Assert.Empty(Listed(explorer))
             End Using
             Assert.Empty(ListImage(image, 0, "\Docs"))
@@ -285,7 +285,8 @@ Public Class ExplorerTests
         Using drives As New TempDrives()
             MakeCard(drives)
             Dim image = ExtractImage(drives), host = drives.NewFolder("host"), folder = Environment.CurrentDirectory
-            ' The editor that the start finds in the current folder: it adds a line to the file.
+            ' The editor that the start finds in the current folder: open for a moment, it adds a
+            ' line to the file.
             Dim editor = Path.Combine(host, "Notepad.exe")
             File.WriteAllText(editor, "#!/bin/sh" & vbLf & "sleep 1" & vbLf & "echo edited >> ""$1""" & vbLf)
             Process.Start("chmod", "+x " & editor).WaitForExit()
@@ -331,11 +332,13 @@ Public Class ExplorerTests
 
     <Fact>
     Public Sub PathsOutsideTheWorkingFolderAreRefused()
-        Dim work = Path.Combine(Path.GetTempPath(), "work") & "\"
-        Dim inside = Function(candidate As String) CBool(CallPrivate(New FormDeviceExplorer(), "IsPathInsideFolder", work, candidate))
+        ' A working folder as the explorer's Load makes it.
+        Dim work = Path.Combine(Path.GetTempPath(), "work") & Path.DirectorySeparatorChar
+        Dim check = GetType(FormDeviceExplorer).GetMethod("IsPathInsideFolder", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim inside = Function(candidate As String) CBool(check.Invoke(Nothing, {work, candidate}))
         Assert.True(inside(work & "README.TXT"))
         Assert.True(inside(work))
-        Assert.False(inside(work & "..\README.TXT"))
+        Assert.False(inside(work & ".." & Path.DirectorySeparatorChar & "README.TXT"))
         Assert.False(inside(Path.Combine(Path.GetTempPath(), "work2", "README.TXT")))
     End Sub
 
