@@ -315,25 +315,25 @@ Public Module Brdiskimglib
             Try
                 ' spec = "vol:target/source|...": split at the first "/" after "vol:"; a target and
                 ' source ending in "\*" copy the whole folder tree.
-                Dim jobs As New List(Of Tuple(Of FatFileSystem, String, String)), total As Long = 0
+                Dim jobs As New List(Of Tuple(Of Integer, String, String)), total As Long = 0
                 For Each entry In spec.Split("|"c)
                     Dim colon = entry.IndexOf(":"c), slash = entry.IndexOf("/"c, colon + 1)
                     If entry.Trim() = "" Then Continue For
                     If colon < 1 OrElse slash < 0 Then Return ERR_INVALID_PARAMETER
-                    Dim vol = CInt(entry.Substring(0, colon)), fs = Volume(vol)
+                    Dim vol = CInt(entry.Substring(0, colon))
                     Dim target = entry.Substring(colon + 1, slash - colon - 1), source = HostPath(entry.Substring(slash + 1))
                     If target.EndsWith("*") Then
                         Dim sourceDir = source.TrimEnd("*"c), targetDir = VolPath(vol, target.TrimEnd("*"c))
-                        If targetDir <> "" AndAlso Not fs.DirectoryExists(targetDir) Then fs.CreateDirectory(targetDir)
+                        If targetDir <> "" AndAlso Not Volume(vol).DirectoryExists(targetDir) Then CreateDirectory(vol, targetDir)
                         For Each folder In Directory.GetDirectories(sourceDir, "*", SearchOption.AllDirectories)
                             Dim dir = JoinPath(targetDir, folder.Substring(sourceDir.Length))
-                            If Not fs.DirectoryExists(dir) Then fs.CreateDirectory(dir)
+                            If Not Volume(vol).DirectoryExists(dir) Then CreateDirectory(vol, dir)
                         Next
                         For Each hostFile In Directory.GetFiles(sourceDir, "*", SearchOption.AllDirectories)
-                            jobs.Add(Tuple.Create(fs, hostFile, JoinPath(targetDir, hostFile.Substring(sourceDir.Length))))
+                            jobs.Add(Tuple.Create(vol, hostFile, JoinPath(targetDir, hostFile.Substring(sourceDir.Length))))
                         Next
                     Else
-                        jobs.Add(Tuple.Create(fs, source, VolPath(vol, target)))
+                        jobs.Add(Tuple.Create(vol, source, VolPath(vol, target)))
                     End If
                 Next
                 For Each job In jobs
@@ -341,7 +341,7 @@ Public Module Brdiskimglib
                 Next
                 StartProgress(total)
                 For Each job In jobs
-                    CopyToVolume(job.Item1, job.Item2, job.Item3)
+                    CopyToVolume(Volume(job.Item1), job.Item2, job.Item3)
                 Next
                 Volatile.Write(progressPercent, 100)
                 Return 0
@@ -414,7 +414,7 @@ Public Module Brdiskimglib
                 Dim fs = Volume(vol), dir = VolPath(vol, path)
                 If dir = "" OrElse fs.Exists(dir) Then Return ERR_ALREADY_EXISTS
                 If ParentPath(dir) <> "" AndAlso Not fs.DirectoryExists(ParentPath(dir)) Then Return ERR_PATH_NOT_FOUND
-                fs.CreateDirectory(dir)
+                CreateDirectory(vol, dir)
                 Return 0
             Catch ex As Exception
                 Return ErrorCode(ex)
@@ -718,6 +718,22 @@ Public Module Brdiskimglib
     Private Function HostPath(ByVal path As String) As String
         Return If(IO.Path.DirectorySeparatorChar = "/"c, path.Replace("\"c, "/"c), path)
     End Function
+
+    ''' <summary>DiscUtils writes only "." and ".." into a new folder's cluster and reads the old bytes
+    ''' after them as entries: they are cleared and the volume opens anew when next used.</summary>
+    Private Sub CreateDirectory(ByVal vol As Integer, ByVal dir As String)
+        Dim fs = Volume(vol), clusterSize = CInt(fs.ClusterSize)
+        Try
+            fs.CreateDirectory(dir)
+        Catch ex As Exception When fs.DirectoryExists(dir) ' the old bytes did not read as entries
+        End Try
+        Dim firstDataSector = fs.ReservedSectorCount + fs.FatCount * fs.FatSize + (fs.MaxRootDirectoryEntries * 32 + fs.SectorSize - 1) \ fs.SectorSize
+        Dim offset = Partition(vol).FirstSector * SECTOR + (firstDataSector + (fs.GetFileId(dir) - 2) * fs.SectorsPerCluster) * fs.SectorSize + 64
+        volumes.Remove(vol)
+        fs.Dispose()
+        diskStream.Position = offset
+        diskStream.Write(New Byte(clusterSize - 65) {}, 0, clusterSize - 64)
+    End Sub
 
     Private Sub CopyToVolume(ByVal fs As FatFileSystem, ByVal source As String, ByVal target As String)
         Dim info As New FileInfo(source), cluster = fs.ClusterSize

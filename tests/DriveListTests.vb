@@ -44,4 +44,31 @@ Public Class DriveListTests
             End Using
         End Using
     End Sub
+
+    ''' <summary>A card that held data before: the folders that the install creates on the new
+    ''' volume keep their files.</summary>
+    <Fact>
+    Public Sub MsDosInstallOnAUsedDriveKeepsTheFilesOfItsFolders()
+        Using drives As New TempDrives()
+            File.WriteAllBytes(drives.AddDrive(0, 64L << 20), Enumerable.Repeat(CByte(&HFF), 64 << 20).ToArray())
+            Dim os = drives.NewFolder("dos")
+            Directory.CreateDirectory(Path.Combine(os, "UTIL"))
+            For Each name In {"IO.SYS", "MSDOS.SYS", "COMMAND.COM", "UTIL/EDIT.COM"}
+                File.WriteAllText(Path.Combine(os, name), "fake " & name)
+            Next
+
+            Using form = StartMainForm()
+                RunWorker(form, "BackgroundWorkerRefreshDriveList")
+                Dim node = form.TreeView.Nodes.Find("DRIVE:0", True)(0)
+                CallPrivate(form, "TreeView_NodeClick", form.TreeView, New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+                form.ComboBoxActions.Text = gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).Name
+                form.ComboBoxOperatingSystemFiles.Text = os
+                Assert.Equal({"The operating system was installed successfully."}, AnswerMessageBoxes(Sub() form.EOI_InstallOperatingSystem()))
+
+                Assert.Equal({"COMMAND.COM", "IO.SYS", "MSDOS.SYS", "UTIL"}, drives.ListVolume(0, 0, "\"))
+                Assert.Equal({"EDIT.COM"}, drives.ListVolume(0, 0, "\UTIL"))
+                Assert.Equal("fake UTIL/EDIT.COM", drives.ReadVolumeFile(0, 0, "\UTIL\EDIT.COM"))
+            End Using
+        End Using
+    End Sub
 End Class
