@@ -181,19 +181,9 @@ Public Class ExplorerTests
     End Sub
 
     ''' <summary>The names in folder directory of a volume of an image file, sorted.</summary>
-    Private Shared Function ListImage(image As String, volume As Integer, directory As String) As String()
-        Dim names As New List(Of String), name As String = "", attributes As Integer
+    Private Shared Function ListImage(drives As TempDrives, image As String, volume As Integer, directory As String) As String()
         DI_SetImageFilename(image)
-        Assert.Equal(0, DI_OpenDiskImage(-1, True, True))
-        Assert.Equal(0, DI_SetCurrentVolumeDir(volume, directory))
-        Dim rc = DI_FindNextVolumeDirEntry(volume, True, 128, name, attributes)
-        Do While rc = 0
-            names.Add(name)
-            rc = DI_FindNextVolumeDirEntry(volume, False, 128, name, attributes)
-        Loop
-        DI_CloseDiskImage()
-        names.Sort(StringComparer.OrdinalIgnoreCase)
-        Return names.ToArray()
+        Return drives.ListVolume(-1, volume, directory)
     End Function
 
     <Fact>
@@ -208,7 +198,7 @@ Public Class ExplorerTests
                 Assert.Contains("new.txt", Listed(explorer))
                 Assert.EndsWith("*", explorer.Text)
             End Using
-            Assert.Equal({"big.dat", "new.txt", "Old", "small.txt"}, ListImage(image, 0, "\Docs"))
+            Assert.Equal({"big.dat", "new.txt", "Old", "small.txt"}, ListImage(drives, image, 0, "\Docs"))
         End Using
     End Sub
 
@@ -227,7 +217,7 @@ Public Class ExplorerTests
                 Assert.Contains("Neu", Listed(explorer))
                 Assert.EndsWith("*", explorer.Text)
             End Using
-            Assert.Equal({"Data", "Neu"}, ListImage(image, 1, "\"))
+            Assert.Equal({"Data", "Neu"}, ListImage(drives, image, 1, "\"))
         End Using
     End Sub
 
@@ -249,7 +239,7 @@ Public Class ExplorerTests
                 Activate(explorer, "VOLUME0", "Docs", "Old")
                 AnswerMessageBoxes(Sub() CallPrivate(explorer, "DeleteFileOrFolder"), DialogResult.Yes)
                 Assert.EndsWith("*", explorer.Text)
-                Assert.Equal({"big.dat", "small.txt"}, ListImage(image, 0, "\Docs"))
+                Assert.Equal({"big.dat", "small.txt"}, ListImage(drives, image, 0, "\Docs"))
                 Assert.Equal({"big.dat", "small.txt"}, Listed(explorer).OrderBy(Function(n) n))
 
                 SelectItems(explorer, "big.dat")
@@ -257,7 +247,7 @@ Public Class ExplorerTests
                 Assert.Equal({question}, AnswerMessageBoxes(Sub() CallPrivate(explorer, "ListView_KeyDown", explorer.ListView, New KeyEventArgs(Keys.Delete)), DialogResult.Yes))
                 Assert.Empty(Listed(explorer))
             End Using
-            Assert.Empty(ListImage(image, 0, "\Docs"))
+            Assert.Empty(ListImage(drives, image, 0, "\Docs"))
         End Using
     End Sub
 
@@ -276,7 +266,7 @@ Public Class ExplorerTests
                 Assert.False(explorer.Text.EndsWith("*"))
             End Using
             Assert.False(File.Exists(image))
-            Assert.Equal({"Data", "Saved"}, ListImage(saved, 1, "\"))
+            Assert.Equal({"Data", "Saved"}, ListImage(drives, saved, 1, "\"))
         End Using
     End Sub
 
@@ -356,7 +346,7 @@ Public Class ExplorerTests
                 Assert.Equal({gLocalize.GetString("NotEnoughDiskSpace")}, messages)
                 Assert.False(explorer.Text.EndsWith("*"))
             End Using
-            Assert.Equal({"Docs", "README.TXT"}, ListImage(image, 0, "\"))
+            Assert.Equal({"Docs", "README.TXT"}, ListImage(drives, image, 0, "\"))
         End Using
     End Sub
 End Class
