@@ -23,6 +23,7 @@ Public Module Brdiskimglib
 
     Private Const SECTOR As Integer = 512
     Private Const FAT32_SECTORS As Long = &H100000 ' FatFileSystem.FormatPartition makes FAT32 from 512 MiB on
+    Private Const FAT12_SECTORS As Long = 8400 ' and refuses up to this size: the stand-in formats FAT12 there
     Private Const ENTRY_ATTRIBUTES As Integer = &H37 ' read-only, hidden, system, directory, archive
     Private Const FILE_ATTRIBUTES As Integer = &H27 ' the same without directory
     Private Const HEADER_SIZE As Integer = 32
@@ -605,8 +606,9 @@ Public Module Brdiskimglib
         Return presets(part)
     End Function
 
-    ''' <summary>MBR with up to four primaries from the presets (DOS style: the first from track 1,
-    ''' each ending on a cylinder boundary, the last clamped to the disk), then the FAT volumes.</summary>
+    ''' <summary>MBR from the presets (DOS style: the first from track 1, each ending on a cylinder
+    ''' boundary, the last clamped to the disk; with more than four, the fourth on is a logical drive
+    ''' in one extended partition, each one track after its EBR), then the FAT volumes.</summary>
     Private Sub WriteNewDisk(ByVal useLoaderCode As Boolean)
         Dim total As Long = diskStream.Length \ SECTOR
         Dim heads = presetHeads, sectorsPerTrack = presetSectorsPerTrack
@@ -623,9 +625,13 @@ Public Module Brdiskimglib
             sum += presets(count).Size
             count += 1
         End While
-        If count > 4 OrElse sum > diskStream.Length Then Throw New DiFailure(ERR_INVALID_PARAMETER)
-        Dim first(count - 1), last(count - 1) As Long, start As Long = sectorsPerTrack
+        If sum > diskStream.Length Then Throw New DiFailure(ERR_INVALID_PARAMETER)
+        Dim first(count - 1), last(count - 1), ebr(count - 1) As Long, start As Long = sectorsPerTrack
         For i = 0 To count - 1
+            If count > 4 AndAlso i >= 3 Then
+                ebr(i) = start
+                start += sectorsPerTrack
+            End If
             first(i) = start
             last(i) = ((start + presets(i).Size \ SECTOR + cylinder - 1) \ cylinder) * cylinder - 1
             If i = count - 1 Then last(i) = Math.Min(last(i), usable - 1)
@@ -634,15 +640,31 @@ Public Module Brdiskimglib
         Next
 
         Dim table = BiosPartitionTable.Initialize(diskStream, chs)
-        For i = 0 To count - 1
-            table.CreatePrimaryBySector(first(i), last(i), PartitionType(last(i) - first(i) + 1, presets(i).Mode), i = 0)
+        For i = 0 To Math.Min(count, 4) - 1
+            If count > 4 AndAlso i = 3 Then
+                table.CreatePrimaryBySector(ebr(3), last(count - 1), CByte(If((presets(3).Mode And 2) <> 0, &HF, &H5)), False)
+            Else
+                table.CreatePrimaryBySector(first(i), last(i), PartitionType(last(i) - first(i) + 1, presets(i).Mode), i = 0)
+            End If
+        Next
+        For i = 3 To count - 1
+            If count <= 4 Then Exit For
+            Dim record(SECTOR - 1) As Byte
+            WriteEntry(record, 0, PartitionType(last(i) - first(i) + 1, presets(i).Mode), first(i), last(i), ebr(i), chs)
+            If i < count - 1 Then WriteEntry(record, 1, &H5, ebr(i + 1), last(i + 1), ebr(3), chs)
+            record(510) = &H55 : record(511) = &HAA
+            diskStream.Position = ebr(i) * SECTOR
+            diskStream.Write(record, 0, SECTOR)
         Next
         StartProgress(count)
         For i = 0 To count - 1
             CheckCancel()
             Dim sectors = last(i) - first(i) + 1
             Using data As New SubStream(diskStream, first(i) * SECTOR, sectors * SECTOR)
-                If presets(i).Format Then
+                If presets(i).Format AndAlso sectors <= FAT12_SECTORS Then
+                    FormatFat12(data, presets(i).Name, chs, first(i), sectors)
+                    If useLoaderCode Then WriteVolumeBootCode(data, False)
+                ElseIf presets(i).Format Then
                     FatFileSystem.FormatPartition(data, presets(i).Name, chs, CInt(first(i)), CInt(sectors), 0).Dispose()
                     If useLoaderCode Then WriteVolumeBootCode(data, sectors >= FAT32_SECTORS)
                 Else
@@ -663,9 +685,52 @@ Public Module Brdiskimglib
     Private Function PartitionType(ByVal sectors As Long, ByVal mode As Integer) As Byte
         Dim hidden = (mode And 1) <> 0, lba = (mode And 2) <> 0
         If sectors >= FAT32_SECTORS Then Return If(hidden, If(lba, &H1C, &H1B), If(lba, &HC, &HB))
+        If sectors <= FAT12_SECTORS Then Return If(hidden, &H11, &H1)
         If sectors < 65536 Then Return If(hidden, &H14, &H4)
         Return If(hidden, &H16, If(lba, &HE, &H6))
     End Function
+
+    ''' <summary>Partition table entry slot of an MBR or EBR sector: LBA start relative to relativeTo,
+    ''' CHS clamped to cylinder 1023 as DOS writes it beyond.</summary>
+    Private Sub WriteEntry(ByVal record As Byte(), ByVal slot As Integer, ByVal type As Byte, ByVal firstSector As Long, ByVal lastSector As Long, ByVal relativeTo As Long, ByVal chs As Geometry)
+        Dim offset = 446 + slot * 16
+        record(offset + 4) = type
+        For Each pair In {New Long() {firstSector, offset + 1}, New Long() {lastSector, offset + 5}}
+            Dim cylinder = pair(0) \ (chs.HeadsPerCylinder * chs.SectorsPerTrack)
+            Dim head = pair(0) \ chs.SectorsPerTrack Mod chs.HeadsPerCylinder, sectorNumber = pair(0) Mod chs.SectorsPerTrack + 1
+            If cylinder > 1023 Then cylinder = 1023 : head = chs.HeadsPerCylinder - 1 : sectorNumber = chs.SectorsPerTrack
+            record(CInt(pair(1))) = CByte(head)
+            record(CInt(pair(1)) + 1) = CByte(sectorNumber Or ((cylinder >> 2) And &HC0))
+            record(CInt(pair(1)) + 2) = CByte(cylinder And &HFF)
+        Next
+        Array.Copy(BitConverter.GetBytes(CUInt(firstSector - relativeTo)), 0, record, offset + 8, 4)
+        Array.Copy(BitConverter.GetBytes(CUInt(lastSector - firstSector + 1)), 0, record, offset + 12, 4)
+    End Sub
+
+    ''' <summary>A FAT12 volume: boot sector with BPB, two FATs and a root directory of 512 entries;
+    ''' clusters of 1, 2 or 4 sectors keep it under 4085 clusters.</summary>
+    Private Sub FormatFat12(ByVal data As Stream, ByVal label As String, ByVal chs As Geometry, ByVal hiddenSectors As Long, ByVal sectors As Long)
+        Dim clusterSectors = 1
+        While sectors \ clusterSectors >= 4085
+            clusterSectors *= 2
+        End While
+        Dim fatSectors = ((sectors \ clusterSectors + 2) * 3 \ 2 + SECTOR - 1) \ SECTOR
+        Dim area(CInt((1 + 2 * fatSectors + 32) * SECTOR) - 1) As Byte ' boot sector, FATs, root directory
+        Dim put = Sub(offset As Integer, value As Long, count As Integer) Array.Copy(BitConverter.GetBytes(value), 0, area, offset, count)
+        area(0) = &HEB : area(1) = &H3C : area(2) = &H90
+        Text.Encoding.ASCII.GetBytes("MSDOS5.0").CopyTo(area, 3)
+        put(11, SECTOR, 2) : area(13) = CByte(clusterSectors) : put(14, 1, 2) : area(16) = 2 : put(17, 512, 2) : put(19, sectors, 2)
+        area(21) = &HF8 : put(22, fatSectors, 2) : put(24, chs.SectorsPerTrack, 2) : put(26, chs.HeadsPerCylinder, 2) : put(28, hiddenSectors, 4)
+        area(36) = &H80 : area(38) = &H29 : put(39, DateTime.Now.Ticks, 4)
+        Text.Encoding.ASCII.GetBytes(If(label = "", "NO NAME", label.ToUpperInvariant()).PadRight(11).Substring(0, 11)).CopyTo(area, 43)
+        Text.Encoding.ASCII.GetBytes("FAT12   ").CopyTo(area, 54)
+        area(510) = &H55 : area(511) = &HAA
+        For Each fatStart In {1, 1 + fatSectors}
+            area(fatStart * SECTOR) = &HF8 : area(fatStart * SECTOR + 1) = &HFF : area(fatStart * SECTOR + 2) = &HFF
+        Next
+        data.Position = 0
+        data.Write(area, 0, area.Length)
+    End Sub
 
     ''' <summary>Loaded boot code around the generated BPB: jump and OEM name (bytes 0-10) and the
     ''' code after the BPB; for FAT32 also the backup boot sector and the extra boot sector.</summary>
