@@ -640,32 +640,31 @@ Public Module Brdiskimglib
         Next
 
         Dim table = BiosPartitionTable.Initialize(diskStream, chs)
-        For i = 0 To Math.Min(count, 4) - 1
-            If count > 4 AndAlso i = 3 Then
-                table.CreatePrimaryBySector(ebr(3), last(count - 1), CByte(If((presets(3).Mode And 2) <> 0, &HF, &H5)), False)
-            Else
-                table.CreatePrimaryBySector(first(i), last(i), PartitionType(last(i) - first(i) + 1, presets(i).Mode), i = 0)
-            End If
+        For i = 0 To If(count > 4, 2, count - 1)
+            table.CreatePrimaryBySector(first(i), last(i), PartitionType(last(i) - first(i) + 1, presets(i).Mode), i = 0)
         Next
-        For i = 3 To count - 1
-            If count <= 4 Then Exit For
-            Dim record(SECTOR - 1) As Byte
-            WriteEntry(record, 0, PartitionType(last(i) - first(i) + 1, presets(i).Mode), first(i), last(i), ebr(i), chs)
-            If i < count - 1 Then WriteEntry(record, 1, &H5, ebr(i + 1), last(i + 1), ebr(3), chs)
-            record(510) = &H55 : record(511) = &HAA
-            diskStream.Position = ebr(i) * SECTOR
-            diskStream.Write(record, 0, SECTOR)
-        Next
+        If count > 4 Then
+            table.CreatePrimaryBySector(ebr(3), last(count - 1), CByte(If((presets(3).Mode And 2) <> 0, &HF, &H5)), False)
+            For i = 3 To count - 1
+                Dim record(SECTOR - 1) As Byte
+                WriteEntry(record, 0, PartitionType(last(i) - first(i) + 1, presets(i).Mode), first(i), last(i), ebr(i), chs)
+                If i < count - 1 Then WriteEntry(record, 1, &H5, ebr(i + 1), last(i + 1), ebr(3), chs)
+                record(510) = &H55 : record(511) = &HAA
+                diskStream.Position = ebr(i) * SECTOR
+                diskStream.Write(record, 0, SECTOR)
+            Next
+        End If
         StartProgress(count)
         For i = 0 To count - 1
             CheckCancel()
             Dim sectors = last(i) - first(i) + 1
             Using data As New SubStream(diskStream, first(i) * SECTOR, sectors * SECTOR)
-                If presets(i).Format AndAlso sectors <= FAT12_SECTORS Then
-                    FormatFat12(data, presets(i).Name, chs, first(i), sectors)
-                    If useLoaderCode Then WriteVolumeBootCode(data, False)
-                ElseIf presets(i).Format Then
-                    FatFileSystem.FormatPartition(data, presets(i).Name, chs, CInt(first(i)), CInt(sectors), 0).Dispose()
+                If presets(i).Format Then
+                    If sectors <= FAT12_SECTORS Then
+                        FormatFat12(data, presets(i).Name, chs, first(i), sectors)
+                    Else
+                        FatFileSystem.FormatPartition(data, presets(i).Name, chs, CInt(first(i)), CInt(sectors), 0).Dispose()
+                    End If
                     If useLoaderCode Then WriteVolumeBootCode(data, sectors >= FAT32_SECTORS)
                 Else
                     data.Write(New Byte(SECTOR - 1) {}, 0, SECTOR) ' no volume: no old boot sector shows through
@@ -696,12 +695,11 @@ Public Module Brdiskimglib
         Dim offset = 446 + slot * 16
         record(offset + 4) = type
         For Each pair In {New Long() {firstSector, offset + 1}, New Long() {lastSector, offset + 5}}
-            Dim cylinder = pair(0) \ (chs.HeadsPerCylinder * chs.SectorsPerTrack)
-            Dim head = pair(0) \ chs.SectorsPerTrack Mod chs.HeadsPerCylinder, sectorNumber = pair(0) Mod chs.SectorsPerTrack + 1
-            If cylinder > 1023 Then cylinder = 1023 : head = chs.HeadsPerCylinder - 1 : sectorNumber = chs.SectorsPerTrack
-            record(CInt(pair(1))) = CByte(head)
-            record(CInt(pair(1)) + 1) = CByte(sectorNumber Or ((cylinder >> 2) And &HC0))
-            record(CInt(pair(1)) + 2) = CByte(cylinder And &HFF)
+            Dim address = chs.ToChsAddress(pair(0))
+            If address.Cylinder > 1023 Then address = New ChsAddress(1023, chs.HeadsPerCylinder - 1, chs.SectorsPerTrack)
+            record(CInt(pair(1))) = CByte(address.Head)
+            record(CInt(pair(1)) + 1) = CByte(address.Sector Or ((address.Cylinder >> 2) And &HC0))
+            record(CInt(pair(1)) + 2) = CByte(address.Cylinder And &HFF)
         Next
         Array.Copy(BitConverter.GetBytes(CUInt(firstSector - relativeTo)), 0, record, offset + 8, 4)
         Array.Copy(BitConverter.GetBytes(CUInt(lastSector - firstSector + 1)), 0, record, offset + 12, 4)
