@@ -24,6 +24,9 @@ Public Class clsToolstripRenderer
 
         e.Graphics.FillRectangle(GradBrush, e.AffectedBounds)
         e.Graphics.FillRectangle(ShadowBrush, BottomEdgeRect)
+        GradBrush.Dispose()
+        ShadowBrush.Dispose()
+        MyToolStrip.Dispose()
     End Sub
 
     Protected Overrides Sub OnRenderButtonBackground(ByVal e As System.Windows.Forms.ToolStripItemRenderEventArgs)
@@ -47,6 +50,8 @@ Public Class clsToolstripRenderer
 
             e.Graphics.FillRectangle(strokeBrush, strokeRect)
             e.Graphics.FillRectangle(gradBrush, fillRect)
+            strokeBrush.Dispose()
+            gradBrush.Dispose()
         End If
 
         ' pressed buttons are filled with the pressed blue only
@@ -63,6 +68,8 @@ Public Class clsToolstripRenderer
 
             e.Graphics.FillRectangle(strokeBrush, strokeRect)
             e.Graphics.FillRectangle(gradBrush, fillRect)
+            strokeBrush.Dispose()
+            gradBrush.Dispose()
         End If
     End Sub
 

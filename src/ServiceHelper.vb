@@ -4,9 +4,10 @@ Imports System.ServiceProcess
 Public Class ServiceHelper
     Public Function IsServiceInstalled(ByVal serviceName As String) As Boolean
         Try
-            Dim ss As New ServiceController(serviceName)
-            Dim sname As String = ss.DisplayName ' <- this line should throw an exception if its not installed, thus kicking you to the Catch block
-            Return True
+            Using ss As New ServiceController(serviceName)
+                Dim sname As String = ss.DisplayName ' <- this line should throw an exception if its not installed, thus kicking you to the Catch block
+                Return True
+            End Using
         Catch ex As Exception
             ' Only error number 5 counts as not installed; any other failure reports the
             ' service as installed.
@@ -25,12 +26,13 @@ Public Class ServiceHelper
         Try
             ' Each wait gets its own 30 seconds, so a call can block for about a minute.
             Dim timeout As New TimeSpan(0, 0, 30)
-            Dim SPCommService As New ServiceController(serviceName)
-            SPCommService.Stop()
-            SPCommService.WaitForStatus(ServiceControllerStatus.Stopped, timeout)
-            SPCommService.Start()
-            SPCommService.WaitForStatus(ServiceControllerStatus.Running, timeout)
-            Return True
+            Using SPCommService As New ServiceController(serviceName)
+                SPCommService.Stop()
+                SPCommService.WaitForStatus(ServiceControllerStatus.Stopped, timeout)
+                SPCommService.Start()
+                SPCommService.WaitForStatus(ServiceControllerStatus.Running, timeout)
+                Return True
+            End Using
         Catch tmoex As TimeoutException
             Return False
         Catch ex As Exception

@@ -21,6 +21,8 @@ Public Class clsMenuRenderer
                                                 Color.WhiteSmoke, _
                                                 LinearGradientMode.Horizontal)
         e.Graphics.FillRectangle(GraphicsBrush, e.AffectedBounds)
+        GraphicsBrush.Dispose()
+        mnuStrip.Dispose()
     End Sub
     Protected Overrides Sub OnRenderImageMargin(ByVal e As ToolStripRenderEventArgs)
         MyBase.OnRenderImageMargin(e)
@@ -44,6 +46,11 @@ Public Class clsMenuRenderer
         e.Graphics.FillRectangle(solidBrushRED, lineRect)
         e.Graphics.FillRectangle(solidBrushWHITE, lineRectWHITE)
         e.Graphics.DrawRectangle(pBorder, borderRect)
+        GraphicsBrush.Dispose()
+        solidBrushRED.Dispose()
+        solidBrushWHITE.Dispose()
+        solidBrushHighlightGrey.Dispose()
+        pBorder.Dispose()
     End Sub
     Protected Overrides Sub OnRenderItemCheck(ByVal e As System.Windows.Forms.ToolStripItemImageRenderEventArgs)
         MyBase.OnRenderItemCheck(e)
@@ -59,6 +66,8 @@ Public Class clsMenuRenderer
             e.Graphics.FillRectangle(solidBrushChecked, checkrec_border)
             e.Graphics.FillRectangle(solidBrushChecked2, checkrec_coll)
             e.Graphics.DrawImage(e.Image, New Point(5, 3))
+            solidBrushChecked.Dispose()
+            solidBrushChecked2.Dispose()
         Else
             Dim checkrec_border As New Rectangle(3, 1, 20, 20)
             Dim checkrec_coll As New Rectangle(4, 2, 18, 18)
@@ -67,6 +76,8 @@ Public Class clsMenuRenderer
             e.Graphics.FillRectangle(solidBrushChecked, checkrec_border)
             e.Graphics.FillRectangle(solidBrushChecked2, checkrec_coll)
             e.Graphics.DrawImage(e.Image, New Point(5, 3))
+            solidBrushChecked.Dispose()
+            solidBrushChecked2.Dispose()
         End If
 
     End Sub
@@ -80,6 +91,8 @@ Public Class clsMenuRenderer
         Dim lineRecWHITE As New Rectangle(32, 4, e.Item.Width - 32, 1)
         e.Graphics.FillRectangle(sepColor, lineRec)
         e.Graphics.FillRectangle(sepColorWhite, lineRecWHITE)
+        sepColor.Dispose()
+        sepColorWhite.Dispose()
     End Sub
     Protected Overrides Sub OnRenderArrow(ByVal e As System.Windows.Forms.ToolStripArrowRenderEventArgs)
         ' ArrowColor must be set before the base call, because the base method draws the arrow
@@ -105,6 +118,8 @@ Public Class clsMenuRenderer
                 ' The dark rounded border is drawn first, then a white one a pixel further out.
                 clsColors.DrawRoundedRectangle(e.Graphics, headerRec.Left - 1, headerRec.Top - 1, headerRec.Width, headerRec.Height + 1, 4, clsColors.clrToolstripBtn_Border)
                 clsColors.DrawRoundedRectangle(e.Graphics, headerRec.Left - 2, headerRec.Top - 2, headerRec.Width + 2, headerRec.Height + 3, 4, Color.White)
+                headerBackColor.Dispose()
+                headerBorderColor.Dispose()
                 e.Item.ForeColor = Color.Black
             ElseIf e.Item.IsOnDropDown AndAlso e.Item.Selected Then
                 Dim subItemRec As Rectangle = New Rectangle(4, 2, e.Item.Width - 6, e.Item.Height - 4)
@@ -117,6 +132,8 @@ Public Class clsMenuRenderer
                 e.Graphics.FillRectangle(selectionBackColor, subItemRec)
                 clsColors.DrawRoundedRectangle(e.Graphics, subItemRec.Left - 1, subItemRec.Top - 1, subItemRec.Width, _
                             subItemRec.Height + 1, 6, clsColors.clrSelectedBG_Border)
+                selectionBackColor.Dispose()
+                selectionBorderColor.Dispose()
 
                 e.Item.ForeColor = Color.Black
             End If
@@ -135,6 +152,8 @@ Public Class clsMenuRenderer
 
                 clsColors.DrawRoundedRectangle(e.Graphics, subItemRec.Left - 2, subItemRec.Top - 2, subItemRec.Width + 2, _
                             subItemRec.Height + 3, 4, Color.White)
+                submenuBackColor.Dispose()
+                selectionBorderColor.Dispose()
                 '---set the forecolor
                 e.Item.ForeColor = Color.Black
             End If
