@@ -261,6 +261,7 @@ CreateStartDat_err:
 
 					If OSDefinition.CalculateMinPart1Size Then
 						.Partitions(0).PartitionSize = CalculateMinSizeFirstPartition()
+						If .Partitions(0).PartitionSize > .DiskSize Then Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
 					Else
 						If OSDefinition.MinSizeFirstPartition > .DiskSize Then 'Enough space?
 							Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
@@ -368,7 +369,7 @@ CreateStartDat_err:
 					Select Case UCase(OSDefinition.OSFiles(i))
 						Case "NK.BIN"
 							If NKBINCompressed = False Then
-								NKBINSize = FileLen(NKBINPath)
+								NKBINSize = NKBINSize + FileLen(NKBINPath)
 							Else
 								' Compressed size is measured by compressing NK.BIN into a temp
 								' file, reading its length, then deleting it.
@@ -378,7 +379,7 @@ CreateStartDat_err:
 									File.Delete(tmpNK)
 								End If
 								CompressFile(NKBINPath, tmpNK)
-								NKBINSize = FileLen(tmpNK)
+								NKBINSize = NKBINSize + FileLen(tmpNK)
 								If File.Exists(tmpNK) Then
 									File.Delete(tmpNK)
 								End If

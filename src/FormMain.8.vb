@@ -82,10 +82,11 @@ Partial Class FormMain
         For sectorSize = 0 To gDriveInformationTable(selectedDriveIndex).PartitionCnt - 1
             DI_PresetPartitionSize(sectorSize, gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).PartitionSize)
 
-            ' 8796093022208 bytes is 8 TiB (2^43). Disks up to and including that size get volume
+            ' CHS addressing reaches 1024 cylinders x 255 heads x 63 sectors x 512 bytes =
+            ' 8422686720 bytes (about 8 GB). Disks up to and including that size get volume
             ' modes 0/1 (CHS). Larger disks get modes 2/3 (LBA). The hidden flag adds 1 in both
             ' cases.
-            If gDriveInformationTable(selectedDriveIndex).DiskSize <= 8796093022208L Then
+            If gDriveInformationTable(selectedDriveIndex).DiskSize <= 8422686720L Then
                 If (gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).Hidden) Then
                     'CHS, HIDDEN
                     DI_PresetVolumePartition(sectorSize, 1)

@@ -209,6 +209,17 @@ Public Class InstallTests
     End Sub
 
     <Fact>
+    Public Sub CardBeyondTheChsLimitGetsLbaPartitionTypes()
+        Using drives As New TempDrives()
+            drives.AddDrive(0, 9L << 30)
+            Using form = StartWithDriveList()
+                Assert.Equal({"The operating system was installed successfully."}, Install(form, 0, EOIActionNumTypes.eEOIActionFormatDevice, ""))
+                Assert.Equal(CByte(&HC), DiskBytes(drives, 0, 450, 1)(0))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InstallAnswersItsChecksWithTheirMessages()
         Using drives As New TempDrives()
             drives.AddDrive(0, 8L << 20)
@@ -217,6 +228,8 @@ Public Class InstallTests
             File.WriteAllText(Path.Combine(tooBig, "DATA.BIN"), New String("x"c, 9000000))
             Dim almostFull = OsFolder(drives, "full", "IO.SYS", "MSDOS.SYS", "COMMAND.COM")
             File.WriteAllText(Path.Combine(almostFull, "DATA.BIN"), New String("x"c, 7500000))
+            Dim ceTooBig = OsFolder(drives, "ce", "NK.BIN", "BLDR", "LOGOXRES.BMP", "LOGOQVGA.BMP")
+            File.WriteAllText(Path.Combine(ceTooBig, "BLDR"), New String("B"c, 9000000))
             Using form = StartWithDriveList()
                 form.ComboBoxActions.Text = gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).Name
                 GlobalSelectedDriveNumber = -1
@@ -228,6 +241,8 @@ Public Class InstallTests
                              Install(form, 0, EOIActionNumTypes.eEOIActionCreateMSDOSCF, tooBig))
                 Assert.Equal({"An error occurred while running the action. Not enough free space on the first partition."},
                              Install(form, 0, EOIActionNumTypes.eEOIActionCreateMSDOSCF, almostFull))
+                ' A calculated first partition larger than the card.
+                Assert.Equal({"The device is too small for the selected operating system."}, Install(form, 0, EOIActionNumTypes.eEOIActionInstallBrWindowsCE, ceTooBig))
             End Using
         End Using
     End Sub
