@@ -140,6 +140,7 @@ FreeUnpartionedDiskSpace_err:
 		Exit Function
 CreateStartDat_err:
 		Err.Clear()
+		FileClose(iStartDatFilePath)
 		CreateStartDat = 1
 	End Function
 
@@ -197,8 +198,8 @@ CreateStartDat_err:
 				PrintLine(hFile, "------------------------------------------------------------------")
 				FileClose(hFile)
 
-				' 1 is returned only when DI_CopyFileToVolume returns True; in every other case
-				' the result is 0.
+				' A failed copy (DI_CopyFileToVolume not 0) returns 1; a copied file is deleted
+				' below and 0 is returned.
 				If DI_CopyFileToVolume(0, TmpFileName, "\IMAGEID.TXT", True) Then
 					Return 1
 				End If
@@ -211,8 +212,11 @@ CreateStartDat_err:
 
 			Return 0
 		Catch ex As Exception
-			' The function ends here without a Return, so the caller gets 0 after the message box.
+			' After the message box the file is closed and 1 is returned, so the caller reports the
+			' failure.
 			MsgBox(ex.Message, MsgBoxStyle.Critical, New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name)
+			If hFile <> 0 Then FileClose(hFile)
+			Return 1
 		End Try
 	End Function
 
@@ -271,9 +275,9 @@ CreateStartDat_err:
 					End If
 
 					' Space left after the first partition is split evenly. Example: disk 1000,
-					' first partition 400, three partitions gives 300 each. CLng rounds to the
-					' nearest whole value.
-					NESegmentSize = CLng((.DiskSize - .Partitions(0).PartitionSize) / (.PartitionCnt - 1))
+					' first partition 400, three partitions gives 300 each. The integer division drops
+					' the remainder, so the partitions never add up to more than the disk.
+					NESegmentSize = CLng((.DiskSize - .Partitions(0).PartitionSize) \ (.PartitionCnt - 1))
 					For ii = 1 To .PartitionCnt - 1
 						.Partitions(ii).PartitionSize = NESegmentSize
 					Next

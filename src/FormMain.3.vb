@@ -136,7 +136,7 @@ Error_Handler:
     Public Function EOI_IsPartitionTypeSupported(partitionType As Integer) As Boolean
         Try
             ' Any partition type code not in this list returns False.
-            If partitionType = 1 Or partitionType = 4 Or partitionType = 22 Or partitionType = 20 Or partitionType = 11 Or partitionType = 27 Or partitionType = 12 Or partitionType = 28 Or partitionType = 126 Or partitionType = 6 Or partitionType = 17 Or partitionType = 14 Then
+            If partitionType = 1 Or partitionType = 4 Or partitionType = 22 Or partitionType = 20 Or partitionType = 11 Or partitionType = 27 Or partitionType = 12 Or partitionType = 28 Or partitionType = 126 Or partitionType = 6 Or partitionType = 17 Or partitionType = 14 Or partitionType = 30 Then
                 Return True
             Else
                 Return False
@@ -222,6 +222,7 @@ Error_Handler:
     ''' prefix, which is kept in mRelPathOSFiles.
     ''' </summary>
     Public Function AllOSFilesExist(FileOrFolder As String, ShowMessageBox As Boolean) As Boolean
+        Dim ZIS As ICSharpCode.SharpZipLib.Zip.ZipInputStream = Nothing
         Try
             Dim i As Short
             Dim j As Short = 0
@@ -251,7 +252,7 @@ Error_Handler:
                 For j = LBound(OSInfos.OSFiles) To OSInfos.nOSFiles - 1
                     ' The archive is reopened for each required file so every search starts at
                     ' the first entry and entry order does not matter.
-                    Dim ZIS As ICSharpCode.SharpZipLib.Zip.ZipInputStream = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(FileOrFolder))
+                    ZIS = New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(FileOrFolder))
                     Dim FILEHEADER As ICSharpCode.SharpZipLib.Zip.ZipEntry = ZIS.GetNextEntry
 
                     If IsNothing(FILEHEADER) Then
@@ -271,7 +272,7 @@ Error_Handler:
                             Dim PathOSFiles As String = Mid(FILEHEADER.Name, 1, file - 1)
 
                             ' Get path to OS files
-                            If mRelPathOSFiles = Nothing Then
+                            If mRelPathOSFiles Is Nothing Then
                                 mRelPathOSFiles = PathOSFiles
                                 Exit Do
                             Else
@@ -319,6 +320,7 @@ Error_Handler:
         Catch ex As Exception
             ' After the message the function returns the default False.
             MsgBox(ex.Message, MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
+            If ZIS IsNot Nothing Then ZIS.Close()
 
         End Try
     End Function
@@ -469,6 +471,7 @@ Error_Handler:
                     ' Without admin rights and without the service, the drive cannot be
                     ' reached, so the application ends.
                     MsgBox(gLocalize.GetString("NotAnAdmin"), MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, gLocalize.GetString("AppName"))
+                    DI_Deinitialize()
                     End 'end application
                 End If
             Else

@@ -226,7 +226,7 @@ Partial Class FormMain
             VolumeType = gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(tDevCnt).PartitionType
             ' Any partition whose type ID is outside this set stops validation, and the ID is
             ' shown in decimal.
-            If VolumeType <> 1 And VolumeType <> 4 And VolumeType <> 20 And VolumeType <> 22 And VolumeType <> 11 And VolumeType <> 27 And VolumeType <> 12 And VolumeType <> 28 And VolumeType <> 14 And VolumeType <> 126 And VolumeType <> 6 Then
+            If VolumeType <> 1 And VolumeType <> 4 And VolumeType <> 20 And VolumeType <> 22 And VolumeType <> 11 And VolumeType <> 27 And VolumeType <> 12 And VolumeType <> 28 And VolumeType <> 14 And VolumeType <> 30 And VolumeType <> 126 And VolumeType <> 6 Then
                 Throw New ApplicationException(gLocalize.GetString("UnknownVolume") & " (ID=" & VolumeType & ").")
             End If
         Next
@@ -512,7 +512,7 @@ Partial Class FormMain
             If IO.Directory.Exists(folder) = False Then Throw New DirectoryNotFoundException
 
             ' fileList is cleared only after the folder check. Errors are shown in a message box
-            ' and not passed on, so the caller may copy an empty or partial list.
+            ' and passed on, so the caller does not copy an empty or partial list.
             fileList = ""
             tCurrentDirectory = New DirectoryInfo(folder)
 
@@ -538,6 +538,7 @@ Partial Class FormMain
             Next
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name)
+            Throw
         End Try
     End Sub
 

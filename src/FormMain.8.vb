@@ -294,13 +294,14 @@ Partial Class FormMain
 
 
                     ' Path.GetTempFileName already creates an empty file. CreateStartDat fills it,
-                    ' and it is deleted once it has been copied to the image.
+                    ' and it is deleted after the copy to the image, also when the copy fails.
                     Dim tempStartDatFilePath As String = Path.GetTempFileName
                     CreateStartDat(tempStartDatFilePath)
 
                     ' Automatic takes precedence over UserDefined because of the ElseIf. A
                     ' user-defined START.DAT that does not exist is skipped without an error.
                     If DI_CopyFileToVolume(0, tempStartDatFilePath, "\START.DAT", True) Then
+                        If File.Exists(tempStartDatFilePath) Then Kill(tempStartDatFilePath)
                         objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotCopySTARTDAT"))
                     End If
 
