@@ -82,10 +82,11 @@ Partial Class FormMain
         For sectorSize = 0 To gDriveInformationTable(selectedDriveIndex).PartitionCnt - 1
             DI_PresetPartitionSize(sectorSize, gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).PartitionSize)
 
-            ' 8796093022208 bytes is 8 TiB (2^43). Disks up to and including that size get volume
+            ' CHS addressing reaches 1024 cylinders x 255 heads x 63 sectors x 512 bytes =
+            ' 8422686720 bytes (about 8 GB). Disks up to and including that size get volume
             ' modes 0/1 (CHS). Larger disks get modes 2/3 (LBA). The hidden flag adds 1 in both
             ' cases.
-            If gDriveInformationTable(selectedDriveIndex).DiskSize <= 8796093022208L Then
+            If gDriveInformationTable(selectedDriveIndex).DiskSize <= 8422686720L Then
                 If (gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).Hidden) Then
                     'CHS, HIDDEN
                     DI_PresetVolumePartition(sectorSize, 1)
@@ -293,13 +294,14 @@ Partial Class FormMain
 
 
                     ' Path.GetTempFileName already creates an empty file. CreateStartDat fills it,
-                    ' and it is deleted once it has been copied to the image.
+                    ' and it is deleted after the copy to the image, also when the copy fails.
                     Dim tempStartDatFilePath As String = Path.GetTempFileName
                     CreateStartDat(tempStartDatFilePath)
 
                     ' Automatic takes precedence over UserDefined because of the ElseIf. A
                     ' user-defined START.DAT that does not exist is skipped without an error.
                     If DI_CopyFileToVolume(0, tempStartDatFilePath, "\START.DAT", True) Then
+                        If File.Exists(tempStartDatFilePath) Then Kill(tempStartDatFilePath)
                         objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotCopySTARTDAT"))
                     End If
 
