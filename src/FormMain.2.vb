@@ -198,9 +198,10 @@ CreateStartDat_err:
 				PrintLine(hFile, "------------------------------------------------------------------")
 				FileClose(hFile)
 
-				' A failed copy (DI_CopyFileToVolume not 0) returns 1; a copied file is deleted
-				' below and 0 is returned.
+				' A failed copy (DI_CopyFileToVolume not 0) deletes the temp file and returns 1; a
+				' copied file is deleted below and 0 is returned.
 				If DI_CopyFileToVolume(0, TmpFileName, "\IMAGEID.TXT", True) Then
+					File.Delete(TmpFileName)
 					Return 1
 				End If
 
