@@ -523,10 +523,10 @@ Public Class FormDeviceExplorer
                                     Throw New ApplicationException(gLocalize.GetString("CanNotDeleteFolder"))
                                 Else
                                     ' ActivateListViewItem may have moved mSelectedDirectoryNode
-                                    ' onto the folder being deleted. In that case the view goes
-                                    ' back to its parent.
-                                    If mSelectedDirectoryNode.Text = ListView.SelectedItems.Item(i).Text Then
-                                        ActivateTreeViewNode(mSelectedDirectoryNode.Parent)
+                                    ' onto the folder being deleted. In that case it goes back to
+                                    ' its parent, which the refresh after the loop shows.
+                                    If NodeGetDirectory(mSelectedDirectoryNode) = directory Then
+                                        mSelectedDirectoryNode = mSelectedDirectoryNode.Parent
                                     End If
                                 End If
                             Else
@@ -1942,6 +1942,8 @@ Public Class FormDeviceExplorer
     ''' Reloads the list whatever the outcome and marks the image modified after a copy.
     ''' </summary>
     Private Sub BackgroundWorkerCopyFileToVolume_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerCopyFileToVolume.RunWorkerCompleted
+        ' The file went into mSelectedDirectory: a node moved onto a clicked folder item goes back to it.
+        If NodeGetDirectory(mSelectedDirectoryNode).TrimEnd("\"c) & "\" <> mSelectedDirectory Then mSelectedDirectoryNode = mSelectedDirectoryNode.Parent
         RefreshFiles(mSelectedDirectoryNode)
         FormProgressDeviceAccess.SingleProgressWatchStop()
         FormProgressDeviceAccess.ProgressBarCompleteProgress.Value = FormProgressDeviceAccess.ProgressBarCompleteProgress.Maximum

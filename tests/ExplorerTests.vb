@@ -197,6 +197,10 @@ Public Class ExplorerTests
                 Assert.Empty(AnswerDialogs(Sub() CallPrivate(explorer, "CopyFileToVolume"), explorer.OpenFileDialog, hostFile))
                 Assert.Contains("new.txt", Listed(explorer))
                 Assert.EndsWith("*", explorer.Text)
+                ' After a click on a folder item the list still shows the folder copied into.
+                SelectItems(explorer, "Old")
+                Assert.Empty(AnswerDialogs(Sub() CallPrivate(explorer, "CopyFileToVolume"), explorer.OpenFileDialog, hostFile))
+                Assert.Equal({"big.dat", "new.txt", "Old", "small.txt"}, Listed(explorer).OrderBy(Function(n) n))
             End Using
             Assert.Equal({"big.dat", "new.txt", "Old", "small.txt"}, ListImage(drives, image, 0, "\Docs"))
         End Using
@@ -248,6 +252,32 @@ Public Class ExplorerTests
                 Assert.Empty(Listed(explorer))
             End Using
             Assert.Empty(ListImage(drives, image, 0, "\Docs"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingListedFoldersKeepsTheShownFolder()
+        Using drives As New TempDrives()
+            MakeCard(drives)
+            Dim image = ExtractImage(drives)
+            DI_SetImageFilename(image)
+            Assert.Equal(0, DI_OpenDiskImage(-1, True, True))
+            Assert.Equal(0, DI_CreateVolumeDir(0, "\Docs\Docs"))
+            DI_CloseDiskImage()
+            drives.WriteVolumeFile(-1, 0, "\Docs\z.txt", "z")
+            Using explorer = OpenExplorer(image)
+                Activate(explorer, "VOLUME0", "Docs")
+                ' A folder named like the shown one, listed before another item.
+                SelectItems(explorer, "Docs", "z.txt")
+                Assert.Single(AnswerMessageBoxes(Sub() CallPrivate(explorer, "DeleteFileOrFolder"), DialogResult.Yes))
+                Assert.Equal({"big.dat", "Old", "small.txt"}, Listed(explorer).OrderBy(Function(n) n))
+                ' A folder alone, onto whose node the click moved mSelectedDirectoryNode.
+                SelectItems(explorer, "Old")
+                Assert.Single(AnswerMessageBoxes(Sub() CallPrivate(explorer, "DeleteFileOrFolder"), DialogResult.Yes))
+                Assert.Equal("Device > VOLUME0 > Docs", explorer.TextBoxAddress.Text)
+                Assert.Equal({"big.dat", "small.txt"}, Listed(explorer).OrderBy(Function(n) n))
+            End Using
+            Assert.Equal({"big.dat", "small.txt"}, ListImage(drives, image, 0, "\Docs"))
         End Using
     End Sub
 
