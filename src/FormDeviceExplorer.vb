@@ -196,8 +196,9 @@ Public Class FormDeviceExplorer
                         'Get the icon of the file type from the tempfile
                         Dim myIcon As System.Drawing.Icon
                         myIcon = System.Drawing.Icon.ExtractAssociatedIcon(filePath)
-                        'Add the file icon to the list of pictures
+                        'Add the file icon to the list of pictures, which keeps its own copy
                         ImageListFileIcons.Images.Add(myIcon)
+                        myIcon.Dispose()
                         'Add the file entry together with the information
                         AddNewFileListNode(folderItem, 128, imageCounter, Math.Round(fileSize / 1024, 2) & " " & "KB", fileSize, fileTimeString, fldTime, attributesString, attributesString)
                         imageCounter = imageCounter + 1
@@ -327,6 +328,7 @@ Public Class FormDeviceExplorer
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
             End If
         Catch ex As Exception
+            DI_CloseDiskImage()
             MsgBox(ex.Message, MsgBoxStyle.Critical, New StackTrace().GetFrame(0).GetMethod.Name)
         End Try
     End Sub
@@ -368,7 +370,7 @@ Public Class FormDeviceExplorer
                 If DI_GetDiskInfo(mDiskNum, diskEncrypted, diskOpenRc, diskSize, heads, cylinders, sectors, partitions) = 0 Then
                     For PartNum = 0 To partitions - 1
                         partID = 0 : partStart = 0 : partLength = 0
-                        ' A failure ends the listing. The Catch below shows nothing, so the tree
+                        ' A failure ends the listing. The Catch below shows it, and the tree
                         ' keeps only the volumes added so far.
                         rc = DI_GetPartitionInfo(PartNum, partID, partStart, partLength)
                         If rc <> 0 Then
@@ -426,6 +428,7 @@ Public Class FormDeviceExplorer
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, New StackTrace().GetFrame(0).GetMethod.Name)
         Finally
             DI_CloseDiskImage()
         End Try
@@ -1602,8 +1605,8 @@ Public Class FormDeviceExplorer
 
     ''' <summary>
     ''' Appends every folder below BaseFolder to FoldersInVolume; the caller seeds the collection
-    ''' with the base folder itself. An error is shown and swallowed, and the caller continues with
-    ''' whatever was collected.
+    ''' with the base folder itself. An error is passed on to the caller, which shows it and stops
+    ''' the copy.
     ''' </summary>
     Public Sub CollectAllFolders(ByVal diskNum As Integer, _
                                  ByVal diskImageFileName As String, _
@@ -1630,7 +1633,7 @@ Public Class FormDeviceExplorer
 
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, New StackTrace().GetFrame(0).GetMethod.Name)
+            Throw
         End Try
     End Sub
 
