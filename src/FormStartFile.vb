@@ -120,7 +120,7 @@ Public Class FormStartFile
         Dim helper = New ThreadHelper()
         Dim lngError As Integer
         Dim CDate1 As DateTime
-        Dim prStartProcess As Process
+        Dim prStartProcess As Process = Nothing
         Dim psiprocessStartInfo As ProcessStartInfo
         Dim strDestinationFile As String
 
@@ -258,9 +258,12 @@ Public Class FormStartFile
             End If
         Catch ex As Exception
             ' Exceptions end here as a message and are not rethrown, so RunWorkerCompleted still
-            ' closes the image and the form.
+            ' closes the image and the form; Cancel keeps the caller from taking a failure for an
+            ' edit written back.
+            e.Result = DialogResult.Cancel
             MsgBox(ex.Message, MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
         Finally
+            If prStartProcess IsNot Nothing Then prStartProcess.Dispose()
         End Try
     End Sub
 
