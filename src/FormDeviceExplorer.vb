@@ -1605,8 +1605,8 @@ Public Class FormDeviceExplorer
 
     ''' <summary>
     ''' Appends every folder below BaseFolder to FoldersInVolume; the caller seeds the collection
-    ''' with the base folder itself. An error is passed on to the caller, which shows it and stops
-    ''' the copy.
+    ''' with the base folder itself. An error is shown and passed on to the caller, which stops the
+    ''' copy.
     ''' </summary>
     Public Sub CollectAllFolders(ByVal diskNum As Integer, _
                                  ByVal diskImageFileName As String, _
@@ -1633,6 +1633,7 @@ Public Class FormDeviceExplorer
 
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, New StackTrace().GetFrame(0).GetMethod.Name)
             Throw
         End Try
     End Sub
