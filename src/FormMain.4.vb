@@ -256,11 +256,11 @@ err_GetDeviceInfo:
                         DrvInfo.AutoDetectGeometryMethod = eoiDiskGeometryAutodetectionMethod.Size
                     End If
                 Next
-                ' The card match is kept only when the drive has at least half the card's listed
-                ' size. For example, a 954 MB drive against a 1024 MB card gives 1908 >= 1024, so
-                ' the database geometry stands. If the nearest card is 2048 MB, 1908 < 2048 and
-                ' the size table below is used instead.
-                If (lngCFSize * 2) >= DrvInfo.lngAutoDetectCFSize Then
+                ' The card match is kept only when a card holds the drive and the drive has at
+                ' least half the card's listed size. For example, a 954 MB drive against a 1024 MB
+                ' card gives 1908 >= 1024, so the database geometry stands. If the nearest card is
+                ' 2048 MB, 1908 < 2048 and the size table below is used instead.
+                If DrvInfo.AutoDetectGeometryMethod = eoiDiskGeometryAutodetectionMethod.Size And (lngCFSize * 2) >= DrvInfo.lngAutoDetectCFSize Then
                     Return 0
                 End If
             End If
@@ -372,10 +372,15 @@ err_GetDeviceInfo:
                     DrvInfo.AutoDetectGeometryMethod = eoiDiskGeometryAutodetectionMethod.Database
                 End If
             Next
+            ' When none of the cards holds the drive, 2 lets the size-based method run.
+            If DrvInfo.AutoDetectGeometryMethod <> eoiDiskGeometryAutodetectionMethod.Database Then
+                Return 2
+            End If
             Return 0
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+            Return 2
         End Try
     End Function
     Private Function AutoDetectDriveGeometry(ByRef DrvInfo As DriveInformation) As Integer

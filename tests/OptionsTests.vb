@@ -144,6 +144,34 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub GeometryFallsBackToTheSizeTableWhenNoCardHoldsTheDriveOrACardEntryIsBad()
+        Dim previous = MySettings.Default.PreferredCFManufacturer
+        Dim database = Path.Combine(Path.GetDirectoryName(GetType(FormMain).Assembly.Location), "cfcards.config")
+        Dim original = File.ReadAllBytes(database)
+        Try
+            Using form = StartMainForm()
+                Dim detect = Function(vendor As String, product As String, megabytes As Long)
+                                 Dim args() As Object = {New DriveInformation With {.strVendorID = vendor, .strProductID = product, .DiskSize = megabytes << 20}}
+                                 AnswerMessageBoxes(Sub() Assert.Equal(0, CInt(CallPrivate(form, "AutoDetectDriveGeometry", args))))
+                                 Dim drive = CType(args(0), DriveInformation)
+                                 Return String.Join("/", drive.strDescription, drive.AutoDetectGeometryMethod, drive.DiskGeometry.DetectedByEOI.SectorsPerTracks, drive.DiskGeometry.DetectedByEOI.TracksPerCylinder)
+                             End Function
+                ' Cards of the name and of the preferred maker exist, but none holds 3000 MB.
+                MySettings.Default.PreferredCFManufacturer = "SanDisk"
+                Assert.Equal("Unknown/Size/63/128", detect("SDCFB", "unknown", 3000))
+                Assert.Equal("Unknown/Size/63/128", detect("SelneDor", "drive0.img", 3000))
+                ' A matching card whose sectors per track is no number.
+                File.WriteAllText(database, "<CFCardDatabase><CFCard ManufacturerID=""SDK"" name=""SanDisk CF 256 MB""><DeviceName>SDCFB-256</DeviceName><size>256</size>" &
+                                  "<gemoSectorsPerTrack>n/a</gemoSectorsPerTrack><gemoTracksPerCylinder>16</gemoTracksPerCylinder><gemoBytesPerSector>512</gemoBytesPerSector></CFCard></CFCardDatabase>")
+                Assert.Equal("Unknown/Size/32/16", detect("SDCFB", "unknown", 200))
+            End Using
+        Finally
+            File.WriteAllBytes(database, original)
+            MySettings.Default.PreferredCFManufacturer = previous
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SettingsKeepTheirDefaultsWhenSavedAndReloaded()
         ' Settings with no stored values yet start at their defaults; as Options does, they are
         ' saved before the dialog and reloaded on Cancel.
