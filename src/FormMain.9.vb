@@ -86,118 +86,123 @@ Partial Friend Class FormMain
         lRet = 0
         myWorker = CType(sender, BackgroundWorker)
 
-        If Not Directory.Exists(extractedImageFolder) Then
-            Directory.CreateDirectory(extractedImageFolder)
-        End If
-
-        DI_CloseDiskImage()
-        DI_SetImageFilename(extractedDiskImageFileName)
-        myWorker.ReportProgress(0, "ExtractImageFileCaption")
-
-        DI_ProgressFuncReset()
-        ' This uses the form field, while the extract worker reads My.Settings.SetImageClean.
-        DI_SetImageClean(mSetImageClean)
-        ' The DI_ calls return nonzero on failure; with Option Strict Off, nonzero counts as True
-        ' here.
-        If DI_RestoreDiskImage(-1, True, diskImageFileName) Then
-            myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CannotExtractDiskImage"))
-        End If
-        ' Cancel is checked after each long DI_ step so the next one does not start.
-        If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
-            Exit Sub
-        End If
-        DI_SetImageFilename(extractedDiskImageFileName)
-        If DI_OpenDiskImage(-1, True, False) Then
-            myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotOpenDiskImage"))
-        End If
-        If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
-            Exit Sub
-        End If
-        If DI_GetDiskInfo(-1, imageDiskInfo.MediaType, imageDiskInfo.LogicalDrives, imageDiskInfo.DiskSize, imageDiskInfo.DiskGeometry.ReportedByWindows.TracksPerCylinder, _
-                              imageDiskInfo.DiskGeometry.ReportedByWindows.SectorsPerTracks, imageDiskInfo.DiskGeometry.ReportedByWindows.BytesPerSector, _
-                              imageDiskInfo.PartitionCnt) Then
-            myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetDiskInfo"))
-        End If
-        action = New eoiAction
-
-        selectedDriveNumber = GlobalSelectedDriveNumber
-        For iPartition = 0 To imageDiskInfo.PartitionCnt - 1
-            lRet = DI_GetPartitionInfo(iPartition, imagePartition.PartitionType, imagePartition.PartitionSize, imagePartition.VolumeSize)
-            If lRet Then
-                myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetPartitionInfo"))
-            End If
-            lRet = DI_GetVolumeInfo(iPartition, cardVolumeInformation.Format, cardVolumeInformation.VolumeName, cardVolumeInformation.DataSize, cardVolumeInformation.FreeSize)
-            ' The volume name becomes a folder name below; without a fallback, unnamed volumes
-            ' would share one source folder. The fallback is set before the lRet check, so a
-            ' failed call still throws.
-            If cardVolumeInformation.VolumeName = "" Then
-                cardVolumeInformation.VolumeName = "Volume" & iPartition
-            End If
-            If lRet Then
-                myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetVolumeInfo"))
-            End If
-            ' These partition type IDs make the card partition hidden; any other type clears the
-            ' flag, so no flag from an earlier layout is kept.
-            If imagePartition.PartitionType = &H1B Or imagePartition.PartitionType = &H16 Or imagePartition.PartitionType = &H14 Or imagePartition.PartitionType = &H1C Or imagePartition.PartitionType = &H11 Then
-                gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = True
-            Else
-                gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = False
-            End If
-            gDriveInformationTable(selectedDriveNumber).Volumes(iPartition).VolumeName = cardVolumeInformation.VolumeName
-            gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataSourceFolder = extractedImageFolder & "\" & cardVolumeInformation.VolumeName
-            gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataTargetFolder = "\"
-            gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).CreateVolume = True
-            gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionType = 4
-            gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionSize = imagePartition.PartitionSize
-        Next
-
-        ' The card layout takes the image's partition count, replacing whatever the selected drive
-        ' had before.
-        gDriveInformationTable(selectedDriveNumber).PartitionCnt = imageDiskInfo.PartitionCnt
-
-        ' imagePartition still holds the values from the last loop pass, so the last partition
-        ' gets its image size plus the card space the image does not use. Example: card
-        ' 4,000,000,000 bytes, image 1,000,000,000, last partition 700,000,000 gives
-        ' 3,700,000,000.
-        ' An image without partitions has no last partition.
-        If imageDiskInfo.PartitionCnt > 0 Then
-            gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (unusedSpaceAfterImageSize - imageDiskInfo.DiskSize)
-        End If
-
-        ' The OS source is partition 0's folder under extractedImageFolder.
-        gUserDefinedOSConfig.OSDirectoryOrZIP = gDriveInformationTable(selectedDriveNumber).Partitions(0).ApplicationDataSourceFolder
-
-        ' If the OS cannot be detected, the restore still runs, but with no OS install and OS set
-        ' to "EMPTY".
+        ' On cancel or error too, the image is closed and the temporary folder and file are
+        ' removed.
         Try
-            action.OS = EOI_GetContainingOS(extractedDiskImageFileName)
-            action.InstallOS = True
-        Catch ex As Exception
-            action.OS = "EMPTY"
-            action.InstallOS = False
+            If Not Directory.Exists(extractedImageFolder) Then
+                Directory.CreateDirectory(extractedImageFolder)
+            End If
+
+            DI_CloseDiskImage()
+            DI_SetImageFilename(extractedDiskImageFileName)
+            myWorker.ReportProgress(0, "ExtractImageFileCaption")
+
+            DI_ProgressFuncReset()
+            ' This uses the form field, while the extract worker reads My.Settings.SetImageClean.
+            DI_SetImageClean(mSetImageClean)
+            ' The DI_ calls return nonzero on failure; with Option Strict Off, nonzero counts as True
+            ' here.
+            If DI_RestoreDiskImage(-1, True, diskImageFileName) Then
+                myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CannotExtractDiskImage"))
+            End If
+            ' Cancel is checked after each long DI_ step so the next one does not start.
+            If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
+                Exit Sub
+            End If
+            DI_SetImageFilename(extractedDiskImageFileName)
+            If DI_OpenDiskImage(-1, True, False) Then
+                myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotOpenDiskImage"))
+            End If
+            If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
+                Exit Sub
+            End If
+            If DI_GetDiskInfo(-1, imageDiskInfo.MediaType, imageDiskInfo.LogicalDrives, imageDiskInfo.DiskSize, imageDiskInfo.DiskGeometry.ReportedByWindows.TracksPerCylinder, _
+                                  imageDiskInfo.DiskGeometry.ReportedByWindows.SectorsPerTracks, imageDiskInfo.DiskGeometry.ReportedByWindows.BytesPerSector, _
+                                  imageDiskInfo.PartitionCnt) Then
+                myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetDiskInfo"))
+            End If
+            action = New eoiAction
+
+            selectedDriveNumber = GlobalSelectedDriveNumber
+            For iPartition = 0 To imageDiskInfo.PartitionCnt - 1
+                lRet = DI_GetPartitionInfo(iPartition, imagePartition.PartitionType, imagePartition.PartitionSize, imagePartition.VolumeSize)
+                If lRet Then
+                    myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetPartitionInfo"))
+                End If
+                lRet = DI_GetVolumeInfo(iPartition, cardVolumeInformation.Format, cardVolumeInformation.VolumeName, cardVolumeInformation.DataSize, cardVolumeInformation.FreeSize)
+                ' The volume name becomes a folder name below; without a fallback, unnamed volumes
+                ' would share one source folder. The fallback is set before the lRet check, so a
+                ' failed call still throws.
+                If cardVolumeInformation.VolumeName = "" Then
+                    cardVolumeInformation.VolumeName = "Volume" & iPartition
+                End If
+                If lRet Then
+                    myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetVolumeInfo"))
+                End If
+                ' These partition type IDs make the card partition hidden; any other type clears the
+                ' flag, so no flag from an earlier layout is kept.
+                If imagePartition.PartitionType = &H1B Or imagePartition.PartitionType = &H16 Or imagePartition.PartitionType = &H14 Or imagePartition.PartitionType = &H1C Or imagePartition.PartitionType = &H11 Then
+                    gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = True
+                Else
+                    gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = False
+                End If
+                gDriveInformationTable(selectedDriveNumber).Volumes(iPartition).VolumeName = cardVolumeInformation.VolumeName
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataSourceFolder = extractedImageFolder & "\" & cardVolumeInformation.VolumeName
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataTargetFolder = "\"
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).CreateVolume = True
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionType = 4
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionSize = imagePartition.PartitionSize
+            Next
+
+            ' The card layout takes the image's partition count, replacing whatever the selected drive
+            ' had before.
+            gDriveInformationTable(selectedDriveNumber).PartitionCnt = imageDiskInfo.PartitionCnt
+
+            ' imagePartition still holds the values from the last loop pass, so the last partition
+            ' gets its image size plus the card space the image does not use. Example: card
+            ' 4,000,000,000 bytes, image 1,000,000,000, last partition 700,000,000 gives
+            ' 3,700,000,000.
+            ' An image without partitions has no last partition.
+            If imageDiskInfo.PartitionCnt > 0 Then
+                gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (unusedSpaceAfterImageSize - imageDiskInfo.DiskSize)
+            End If
+
+            ' The OS source is partition 0's folder under extractedImageFolder.
+            gUserDefinedOSConfig.OSDirectoryOrZIP = gDriveInformationTable(selectedDriveNumber).Partitions(0).ApplicationDataSourceFolder
+
+            ' If the OS cannot be detected, the restore still runs, but with no OS install and OS set
+            ' to "EMPTY".
+            Try
+                action.OS = EOI_GetContainingOS(extractedDiskImageFileName)
+                action.InstallOS = True
+            Catch ex As Exception
+                action.OS = "EMPTY"
+                action.InstallOS = False
+            End Try
+
+            ' This must run before the install below, which reads each partition's
+            ' ApplicationDataSourceFolder under extractedImageFolder.
+            FormDeviceExplorer.CopyDeviceOrDiskImageToHardDisk(-1, extractedDiskImageFileName, extractedImageFolder, False)
+
+            action.BIOSUpdateSupport = False
+            action.Description = "Restores the disk image and adapts the size to the new CompactFlash card."
+            action.ExtendedOSCopy = False
+            action.ForceUsedGeometry = forcedDiskGeometry
+            ' The action accepts devices up to 8192 MB.
+            action.MaxSizeOfDeviceMB = 8192
+            action.Name = "Restore Disk Image and adpat size"
+            action.OSFilesDescription = ""
+            EOI_InstallOperatingSystemToDisk(sender, e, 100, True, action)
+
+        Finally
+            DI_CloseDiskImage()
+            If Directory.Exists(extractedImageFolder) Then
+                myFileAndFolderHelper.KillFolder(extractedImageFolder, True) 'Remove Temp Folder incl. Files
+            End If
+            If File.Exists(extractedDiskImageFileName) Then
+                File.Delete(extractedDiskImageFileName)
+            End If
         End Try
-
-        ' This must run before the install below, which reads each partition's
-        ' ApplicationDataSourceFolder under extractedImageFolder.
-        FormDeviceExplorer.CopyDeviceOrDiskImageToHardDisk(-1, extractedDiskImageFileName, extractedImageFolder, False)
-
-        action.BIOSUpdateSupport = False
-        action.Description = "Restores the disk image and adapts the size to the new CompactFlash card."
-        action.ExtendedOSCopy = False
-        action.ForceUsedGeometry = forcedDiskGeometry
-        ' The action accepts devices up to 8192 MB.
-        action.MaxSizeOfDeviceMB = 8192
-        action.Name = "Restore Disk Image and adpat size"
-        action.OSFilesDescription = ""
-        EOI_InstallOperatingSystemToDisk(sender, e, 100, True, action)
-
-
-        If Directory.Exists(extractedImageFolder) Then
-            myFileAndFolderHelper.KillFolder(extractedImageFolder, True) 'Remove Temp Folder incl. Files
-        End If
-        If File.Exists(extractedDiskImageFileName) Then
-            File.Delete(extractedDiskImageFileName)
-        End If
 
     End Sub
 
@@ -355,6 +360,8 @@ Partial Friend Class FormMain
 
         End If
         If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
+            DI_CloseDiskImage()
+            File.Delete(targetDiskImage)
             Exit Sub
         End If
 
@@ -366,8 +373,10 @@ Partial Friend Class FormMain
         myResult.OutputFile = targetDiskImage
         e.Result = myResult
 
-        ' Once cancelled, the completed handler ignores e.Result and marks the file invalid.
+        ' Once cancelled, the completed handler ignores e.Result and marks the file invalid, so
+        ' the file is deleted here.
         If myThreadHelper.ThreadHelperCheckForCancel(sender, e) Then
+            File.Delete(targetDiskImage)
             Exit Sub
         End If
     End Sub

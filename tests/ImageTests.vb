@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -252,6 +253,32 @@ Public Class ImageTests
                 Assert.Equal(gLocalize.GetString("DeviceToSmall_1") & " 32 MB " & gLocalize.GetString("DeviceToSmall_2"), run.Messages.Last())
                 Assert.All(ReadBytes(drives, 2, 1024), Sub(b) Assert.Equal(0, b))
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>Open image and restore adapted to the size each unpack the image to a temporary
+    ''' file, which a cancel after the unpack deletes.</summary>
+    <Fact>
+    Public Sub ACancelAfterTheUnpackLeavesNoTemporaryImage()
+        Using drives As New TempDrives(), form = StartMainForm()
+            drives.AddDrive(0, MB)
+            Dim image = Path.Combine(drives.Folder, "card.eo2")
+            Assert.Equal(0, DI_OpenDiskImage(0, True, True))
+            Assert.Equal(0, DI_SaveDiskImage(image, 0, True))
+            DI_CloseDiskImage()
+            Dim worker As New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
+            worker.CancelAsync()
+            Dim work As New DoWorkEventArgs(image)
+            CallPrivate(form, "BackgroundWorkerExtractDiskImage_DoWork", worker, work)
+            Assert.True(work.Cancel)
+            ' The unpacked file, the current image file, is gone.
+            Assert.NotEqual(0, DI_OpenDiskImage(-1, True, True))
+
+            GlobalSelectedDriveNumber = 0
+            work = New DoWorkEventArgs(Nothing)
+            CallPrivate(form, "EOI_RestoreDiskImageAdaptSize", image, eoiForcedUsedDiskGeometry.EOI, worker, work)
+            Assert.True(work.Cancel)
+            Assert.NotEqual(0, DI_OpenDiskImage(-1, True, True))
         End Using
     End Sub
 
