@@ -253,11 +253,10 @@ Partial Friend Class FormMain
                     Do Until lRet
                         fileInfo = fileInfo.ToUpper
 
-                        ' If both bootloader names of one config exist, its key is added twice;
-                        ' Collection.Add then throws and detection fails.
-                        If fileInfo = bootloaderFAT16 Then
+                        ' If both bootloader names of one config exist, its key is added once.
+                        If fileInfo = bootloaderFAT16 And Not availableOSConfig.Contains(eoiOSConfig.Name) Then
                             availableOSConfig.Add(eoiOSConfig.Name, eoiOSConfig.Name)
-                        ElseIf fileInfo = bootloaderFAT32 Then
+                        ElseIf fileInfo = bootloaderFAT32 And Not availableOSConfig.Contains(eoiOSConfig.Name) Then
                             availableOSConfig.Add(eoiOSConfig.Name, eoiOSConfig.Name)
                         End If
 
