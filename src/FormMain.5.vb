@@ -190,8 +190,7 @@ Partial Friend Class FormMain
 
     Private Function CreateImageInfo(ByVal strFileName As String) As Integer
 
-        ' Any error jumps to the handler, which clears it. The report then ends without a message,
-        ' and FileClose is skipped.
+        ' Any error jumps to the handler, which closes the file, clears the error and returns 1.
         On Error GoTo CreateImageInfo_Error
 
         Dim iFileNumber As Integer
@@ -257,7 +256,9 @@ Partial Friend Class FormMain
 
 CreateImageInfo_Error:
 
+        FileClose(iFileNumber)
         Err.Clear()
+        CreateImageInfo = 1
 
 
     End Function

@@ -458,7 +458,9 @@ Partial Class FormMain
 
         ' The info file is written only after the image has been saved, flushed and closed without
         ' error.
-        CreateImageInfo(backupImageFileName)
+        If CreateImageInfo(backupImageFileName) <> 0 Then
+            objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotCreateDiskImage"))
+        End If
 
 
         If objThreadHelper.ThreadHelperCheckForCancel(sender, e) Then Return
