@@ -323,16 +323,16 @@ Partial Friend Class FormMain
                 NumUnpartitionedBytes = 0
                 bytesRead = 0
 
-                ' After this loop bytesRead holds the size of the last partition only. With
+                ' After this loop bytesRead holds the total size of all partitions. With
                 ' PartitionCnt = 0 the loop is skipped and bytesRead stays 0, so the trimming
                 ' below never indexes partition -1.
                 For index = 0 To gDriveInformationTable(i).PartitionCnt - 1
-                    bytesRead = gDriveInformationTable(i).Partitions(index).PartitionSize
+                    bytesRead = bytesRead + gDriveInformationTable(i).Partitions(index).PartitionSize
                 Next index
 
-                ' If that size is larger than the disk, the excess plus 10.48576 is taken off the
-                ' last partition. For example, disk 1000 and last partition 1200 give an excess of
-                ' 200, and 1200 - 200 - 10.48576 = 989.51424, which CLng rounds to 990.
+                ' If that total is larger than the disk, the excess plus 10.48576 is taken off the
+                ' last partition. For example, disk 1000 and partitions 400 and 800 give an excess
+                ' of 200, and 800 - 200 - 10.48576 = 589.51424, which CLng rounds to 590.
                 If bytesRead > gDriveInformationTable(i).DiskSize Then
                     NumUnpartitionedBytes = bytesRead - gDriveInformationTable(i).DiskSize
                     gDriveInformationTable(i).Partitions(gDriveInformationTable(i).PartitionCnt - 1).PartitionSize = _
@@ -467,6 +467,7 @@ Partial Friend Class FormMain
             FormProgressRefreshDriveList.Close()
             Me.EnableDisableControls(False)
             TabControl.SelectTab(0)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, gLocalize.GetString("AppName"))
         Finally
             ' Runs on success, error and cancel alike, which ends the ShowDialog in
             ' EOI_RefreshDriveList.
