@@ -598,9 +598,8 @@ ErrShowFixedDrives:
                     Exit Sub
                 End If
                 diskImageFileName = .FileName
-                ' The test looks for eo2 anywhere in the full path, not only in the extension. The
-                ' flag is False when eo2 is found and True otherwise.
-                If InStr(diskImageFileName, "eo2") > 0 Then
+                ' The flag is False for the extension eo2 in any case and True otherwise.
+                If LCase(System.IO.Path.GetExtension(diskImageFileName)) = ".eo2" Then
                     mSetImageClean = False
                 Else
                     mSetImageClean = True
