@@ -234,7 +234,7 @@ Friend Class FormDriveProperties
     End Sub
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        ' If SaveSettings throws, the error is cleared without a message and the form stays open.
+        ' If SaveSettings throws, the error is shown and cleared, and the form stays open.
         On Error GoTo L0
 
         If CheckSettings() = 0 Then
@@ -245,6 +245,7 @@ Friend Class FormDriveProperties
 
         Exit Sub
 L0:
+        MsgBox(Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, gLocalize.GetString("AppName"))
         Err.Clear()
 
     End Sub
