@@ -141,7 +141,7 @@ Partial Class FormMain
         resources.ApplyResources(Me.TextBoxSETTINGSREG, "TextBoxSETTINGSREG")
         Me.TextBoxSETTINGSREG.BackColor = System.Drawing.Color.White
         Me.TextBoxSETTINGSREG.BackgroundImage = Nothing
-        Me.TextBoxSETTINGSREG.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        Me.TextBoxSETTINGSREG.Cursor = System.Windows.Forms.Cursors.IBeam
         Me.TextBoxSETTINGSREG.Font = Nothing
         Me.TextBoxSETTINGSREG.ForeColor = System.Drawing.SystemColors.WindowText
         Me.HelpProvider.SetHelpKeyword(Me.TextBoxSETTINGSREG, resources.GetString("TextBoxSETTINGSREG.HelpKeyword"))
