@@ -381,7 +381,7 @@ Public Class FormDeviceExplorer
                             TreeNodeIconKey = ""
                             ' These partition IDs only change the icon; the volume stays
                             ' browsable.
-                            If partID = &H16 Or partID = &H14 Or partID = &H1C Or partID = &H11 Or partID = &H11 Or partID = &H1B Then
+                            If partID = &H16 Or partID = &H14 Or partID = &H1C Or partID = &H11 Or partID = &H1E Or partID = &H1B Then
                                 TreeNodeIconKey = "VolumeHidden"
                             Else
                                 TreeNodeIconKey = "Volume"

@@ -295,6 +295,8 @@ Partial Friend Class FormMain
                             PartitionInfo.Hidden = True
                         Case 17
                             PartitionInfo.Hidden = True
+                        Case 30
+                            PartitionInfo.Hidden = True
                         Case Else
                             PartitionInfo.Hidden = False
                     End Select

@@ -141,7 +141,7 @@ Partial Friend Class FormMain
                 End If
                 ' These partition type IDs make the card partition hidden; any other type clears the
                 ' flag, so no flag from an earlier layout is kept.
-                If imagePartition.PartitionType = &H1B Or imagePartition.PartitionType = &H16 Or imagePartition.PartitionType = &H14 Or imagePartition.PartitionType = &H1C Or imagePartition.PartitionType = &H11 Then
+                If imagePartition.PartitionType = &H1B Or imagePartition.PartitionType = &H16 Or imagePartition.PartitionType = &H14 Or imagePartition.PartitionType = &H1C Or imagePartition.PartitionType = &H11 Or imagePartition.PartitionType = &H1E Then
                     gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = True
                 Else
                     gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = False
