@@ -74,10 +74,9 @@ Public Class clsToolstripRenderer
     End Sub
 
     Protected Overrides Sub OnRenderSeparator(ByVal e As System.Windows.Forms.ToolStripSeparatorRenderEventArgs)
-        Dim sep As ToolStripSeparator = CType(e.Item, ToolStripSeparator)
         ' The base is not called; the line is one pixel wide at x 0, inset 4 pixels top and
         ' bottom, so a 25-pixel separator gets a 17-pixel line from y 4.
-        e.Graphics.FillRectangle(Brushes.Silver, 0, 4, 1, sep.Bounds.Height - 8)
+        e.Graphics.FillRectangle(Brushes.Silver, 0, 4, 1, e.Item.Bounds.Height - 8)
     End Sub
 
     Public Sub New()

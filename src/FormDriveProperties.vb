@@ -84,12 +84,12 @@ Friend Class FormDriveProperties
         End Try
     End Sub
 
-    Private Sub UpdateDiskGeometrieValues(ByVal rebortedBy As eoiForcedUsedDiskGeometry)
+    Private Sub UpdateDiskGeometrieValues(ByVal reportedBy As eoiForcedUsedDiskGeometry)
 
         Dim intDriveNUmber As Integer
         intDriveNUmber = GlobalSelectedDriveNumber
 
-        Select Case rebortedBy
+        Select Case reportedBy
             Case eoiForcedUsedDiskGeometry.EOI
                 LabelSectorsPerTrack.Text = CStr(gDriveInformationTable(intDriveNUmber).DiskGeometry.DetectedByEOI.SectorsPerTracks)
                 LabelBytesPerSector.Text = CStr(gDriveInformationTable(intDriveNUmber).DiskGeometry.DetectedByEOI.BytesPerSector)
@@ -171,7 +171,7 @@ Friend Class FormDriveProperties
             End If
 
             LabelPartitionen.Text = CStr(gDriveInformationTable(intDriveNumber).PartitionCnt)
-            LabelProductID.Text = CStr(gDriveInformationTable(intDriveNumber).strProductID)
+            LabelProductID.Text = gDriveInformationTable(intDriveNumber).strProductID
             LabelProductRevision.Text = gDriveInformationTable(intDriveNumber).strProductRev
             LabelSerialNumber.Text = gDriveInformationTable(intDriveNumber).strSerialNumber
 
@@ -207,13 +207,13 @@ Friend Class FormDriveProperties
                         Order By CInt(sCFCard.Element("SizeMB")) Ascending _
                         Where (sCFCard.Element("ManufacturerID").Value <> "") _
                         Select CFCard = New With {.ManufacturerID = sCFCard.Element("ManufacturerID").Value.ToUpper, .Name = sCFCard.Element("Name").Value, .SizeMB = sCFCard.Element("SizeMB").Value} _
-                        Order By CStr(CFCard.ManufacturerID) Ascending
+                        Order By CFCard.ManufacturerID Ascending
 
             For Each sItem In query
                 ' A name that appears more than once is listed only at its first position.
                 ' SetGeometry then takes the first matching card in file order, which may not be
                 ' the card that set this position.
-                If Not ComboBoxManualGeometrie.Items.Contains(CStr(sItem.Name)) Then
+                If Not ComboBoxManualGeometrie.Items.Contains(sItem.Name) Then
                     ComboBoxManualGeometrie.Items.Add(sItem.Name)
                 End If
             Next
@@ -310,7 +310,7 @@ L0:
 
     End Sub
 
-    Private Sub ButtonSetGeometry_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetGeometry.Click
+    Private Sub ButtonSetGeometry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetGeometry.Click
         SetGeometry()
 
     End Sub

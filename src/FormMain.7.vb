@@ -538,7 +538,7 @@ Partial Friend Class FormMain
                 NewPartitionNr = gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt
 
                 gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(NewPartitionNr - 1).PartitionSize = FreeUnpartitionedSpace
-                gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(NewPartitionNr - 1).PartitionType = 126
+                gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(NewPartitionNr - 1).PartitionType = PARTITION_BR_ANYFAT
                 gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(NewPartitionNr - 1).CreateVolume = True
 
                 'In case the new partition number is 1, then make it visible that no values are locked in the case the partition number 1 was added

@@ -147,11 +147,11 @@ Partial Class FormMain
         ' from this point.
         DI_ProgressFuncReset()
 
-        ' Fixed loads up to four boot files (slots 0 to 3) before creating the image. A boot file
-        ' whose name is empty is skipped. USERDEFINED loads none and passes its own boot sector
+        ' FromFile loads up to four boot files (slots 0 to 3) before creating the image. A boot file
+        ' whose name is empty is skipped. Fixed loads none and passes its own boot sector
         ' type instead of 256.
         Select Case GetBootsectorType(selectedAction.OS)
-            Case bootsectorType.Fixed
+            Case eoiBootSectorType.FromFile
                 If GetMasterBootRecord(selectedAction.OS) <> "" Then
                     bootloaderPbrFilePath = My.Application.Info.DirectoryPath + "\Bootsectors\" + GetMasterBootRecord(selectedAction.OS)
                     If Not File.Exists(bootloaderPbrFilePath) Then
@@ -213,7 +213,7 @@ Partial Class FormMain
                     objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotCreateDiskImage") & "Error:" & returnCode & ".")
                 End If
 
-            Case bootsectorType.USERDEFINED
+            Case eoiBootSectorType.Fixed
                 FormProgressDeviceAccess.SingleProgressWatchStart()
                 'Open an empty Image
                 DI_SetImageClean(My.Settings.SetImageClean)

@@ -84,10 +84,7 @@ Friend Class FormOptions
     End Sub
 
     Private Sub cmbPreSelectedCFManufacterer_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cmbPreSelectedCFManufacterer.KeyDown
-        Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         m_NeedRefresh = True
-        KeyCode = 0
     End Sub
 
     ''' <summary>

@@ -17,7 +17,7 @@ Friend Class FormPreferencesPartition
 
   Private m_Modified As Boolean
 
-  Private Sub cmdCalculateFreeSpace_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+  Private Sub CalculateFreeSpace(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
     ' Any failure, such as an index out of range in the drive table, exits silently and leaves the
     ' size text and the modified flag unchanged.
     On Error GoTo exithere
@@ -110,8 +110,7 @@ exithere:
 
       If volumeName.Length > 8 Then Return False
       If volumeName.Contains(" ") Then Return False
-      Dim s As String = volumeName.ToUpper()
-      If Not s = volumeName Then Return False
+      If volumeName.ToUpper() <> volumeName Then Return False
 
       Return True
 
@@ -205,7 +204,6 @@ exithere:
 
   Private Sub txtApplicationData_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
     Dim KeyCode As Short = eventArgs.KeyCode
-    Dim Shift As Short = eventArgs.KeyData \ &H10000
     If KeyCode = System.Windows.Forms.Keys.Delete Or KeyCode = System.Windows.Forms.Keys.Back Then
       TextBoxApplicationDataOnLocalHardDrive.Text = ""
       TextBoxApplicationDataTargetDirectory.Text = ""
@@ -269,7 +267,7 @@ exithere:
   End Sub
 
   Private Sub ButtonAvailableSpaceRemaining_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAvailableSpaceRemaining.Click
-    cmdCalculateFreeSpace_ClickEvent(ButtonAvailableSpaceRemaining, New System.EventArgs())
+    CalculateFreeSpace(ButtonAvailableSpaceRemaining, New System.EventArgs())
   End Sub
 
   Private Sub cmdCancel_ContextClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -285,10 +283,7 @@ exithere:
   End Sub
 
   Private Sub SaveSettings()
-    Dim sAppDataTargetPath As String
     Dim i As Integer
-
-    sAppDataTargetPath = ""
 
     'Check if valid ...
     If CheckPartitionSettings() = 0 Then
@@ -297,8 +292,7 @@ exithere:
         If Not Strings.Left(TextBoxApplicationDataTargetDirectory.Text, 1) = "\" Then
           ' Target path is normalised to start and end with a backslash. Example: "data" becomes
           ' "\data\".
-          sAppDataTargetPath += "\" & TextBoxApplicationDataTargetDirectory.Text
-          TextBoxApplicationDataTargetDirectory.Text = sAppDataTargetPath
+          TextBoxApplicationDataTargetDirectory.Text = "\" & TextBoxApplicationDataTargetDirectory.Text
         End If
         If Not Strings.Right(TextBoxApplicationDataTargetDirectory.Text, 1) = "\" Then
           TextBoxApplicationDataTargetDirectory.Text &= "\"
@@ -322,7 +316,7 @@ exithere:
       gDriveInformationTable(i).Partitions(GlobalSelectedPartition).CreateVolume = True
       ' Megabytes to bytes. Example: 2.5 MB gives 2.5 * 1024 * 1024 = 2621440 bytes.
       gDriveInformationTable(i).Partitions(GlobalSelectedPartition).PartitionSize = TextBoxPartitionSize.Text * 1024 * 1024
-      gDriveInformationTable(i).Partitions(GlobalSelectedPartition).PartitionType = 126
+      gDriveInformationTable(i).Partitions(GlobalSelectedPartition).PartitionType = PARTITION_BR_ANYFAT
       gDriveInformationTable(i).Partitions(GlobalSelectedPartition).ApplicationDataSourceFolder = TextBoxApplicationDataOnLocalHardDrive.Tag
       gDriveInformationTable(i).Partitions(GlobalSelectedPartition).ApplicationDataTargetFolder = TextBoxApplicationDataTargetDirectory.Text
 

@@ -137,7 +137,7 @@ Module ModuleGlobalConstants
     ' Booleans
     Public bCancel As Boolean
 
-    ' Compress.dll functions: CompressFile is in the BrBinCompress stand-in (stubs/)
+    ' Compress.dll functions
 
 #End Region
 #Region "Constant-/Type Definitions"
@@ -152,14 +152,6 @@ Module ModuleGlobalConstants
     Public Enum eoiBootSectorType
         FromFile
         Fixed
-    End Enum
-    ''' <summary>
-    ''' Case values of the install's boot sector branch: Fixed loads the boot sector files (an OS
-    ''' configured eoiBootSectorType.FromFile), USERDEFINED uses FixedBootSectorType.
-    ''' </summary>
-    Public Enum bootsectorType
-        Fixed = 0
-        USERDEFINED = 1
     End Enum
     Public Enum eEOIFileSystemTypes
         eEOIFileSystemFAT16
@@ -233,9 +225,7 @@ Module ModuleGlobalConstants
         Dim UseLBA As Boolean                ' Compatibility mode. Is not implmented
         Dim MasterBootRecordFileName As String           ' File name of the master boot record
         Public Sub Initialize()
-            ' PARTITION_FAT32 is &HB = 11, so the upper bound is 10 and OSFiles gets 11 entries, 0
-            ' to 10.
-            ReDim OSFiles(PARTITION_FAT32 - 1)
+            ReDim OSFiles(10)
             OSFiles.Initialize()
         End Sub
     End Structure
@@ -299,10 +289,10 @@ Module ModuleGlobalConstants
         Dim AutoDetectGeometryMethod As eoiDiskGeometryAutodetectionMethod  ' Methode mit welcher die Diskgeometrie bestimmt wurde
         Dim strDescription As String 'Description found in config file
         Public Sub Initialize()
-            ' Sized like OSFiles, 11 entries each. Clear must follow both ReDim calls.
-            ReDim Partitions(PARTITION_FAT32 - 1)
+            ' Clear must follow both ReDim calls.
+            ReDim Partitions(MAXIMUM_PARTITIONS)
             Partitions.Initialize()
-            ReDim Volumes(PARTITION_FAT32 - 1)
+            ReDim Volumes(MAXIMUM_VOLUMES)
             Volumes.Initialize()
             Clear()
         End Sub
@@ -333,8 +323,7 @@ Module ModuleGlobalConstants
             strProductID = ""
             strProductRev = ""
             strSerialNumber = ""
-            ' 0 is eoiDiskGeometryAutodetectionMethod.Unkown.
-            AutoDetectGeometryMethod = 0
+            AutoDetectGeometryMethod = eoiDiskGeometryAutodetectionMethod.Unkown
             strDescription = ""
             For intPartition As Integer = 0 To Partitions.Length - 1
                 Partitions(intPartition).Clear()

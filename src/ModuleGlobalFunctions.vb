@@ -46,8 +46,8 @@ Module ModuleGlobalFunctions
         On Error GoTo L0
         Dim OSString As String
         Select Case Number
-            Case 3 : OSString = "Microsoft Windows CE 4.1"
-            Case 5 : OSString = "Microsoft Windows CE 4.2"
+            Case 3 : OSString = OS_WINDOWS_CE41
+            Case 5 : OSString = OS_WINDOWS_CE42
             Case Else : OSString = ""
         End Select
 L0:
@@ -111,10 +111,9 @@ L0:
     ''' </summary>
     Public Function GetBootsectorType(ByRef OSString As String) As Integer
         On Error GoTo L0
-        Dim l_intReturn As Integer = -1
         For I As Short = LBound(gApplicationDefinedOSConfig) To UBound(gApplicationDefinedOSConfig)
             If (gApplicationDefinedOSConfig(I).Name = OSString) Then
-                Return CType(gApplicationDefinedOSConfig(I).BootsectorType, Integer)
+                Return gApplicationDefinedOSConfig(I).BootsectorType
             End If
         Next I
 L0:

@@ -5,7 +5,7 @@ Imports System.Drawing.Drawing2D
 ''' selected items.
 ''' </summary>
 Public Module clsColors
-    Public clsrImageMarginLightGrey As Color = Color.FromArgb(241, 241, 241)
+    Public clrImageMarginLightGrey As Color = Color.FromArgb(241, 241, 241)
     Public clrImageMarginLine As Color = Color.FromArgb(197, 197, 197)
     Public clrSubmenuBG As Color = Color.FromArgb(250, 250, 250)
     Public clrMenuBorder As Color = Color.FromArgb(151, 151, 151)

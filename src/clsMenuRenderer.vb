@@ -26,14 +26,14 @@ Public Class clsMenuRenderer
     End Sub
     Protected Overrides Sub OnRenderImageMargin(ByVal e As ToolStripRenderEventArgs)
         MyBase.OnRenderImageMargin(e)
-        Dim GraphicsBrush As New LinearGradientBrush(e.AffectedBounds, clsColors.clsrImageMarginLightGrey, clsColors.clsrImageMarginLightGrey, LinearGradientMode.Horizontal)
-        Dim solidBrushRED As New SolidBrush(clsColors.clrImageMarginLine)
+        Dim GraphicsBrush As New LinearGradientBrush(e.AffectedBounds, clsColors.clrImageMarginLightGrey, clsColors.clrImageMarginLightGrey, LinearGradientMode.Horizontal)
+        Dim solidBrushMarginLine As New SolidBrush(clsColors.clrImageMarginLine)
         Dim solidBrushWHITE As New SolidBrush(Color.White)
         ' The margin line sits just right of the margin (x = margin width), with a white line one
         ' pixel further right for an etched look.
         Dim lineRect As New Rectangle(e.AffectedBounds.Width, 2, 1, e.AffectedBounds.Height)
         Dim lineRectWHITE As New Rectangle(e.AffectedBounds.Width + 1, 2, 1, e.AffectedBounds.Height)
-        Dim solidBrushHighlightGrey As New SolidBrush(clsColors.clrSubmenuBG)
+        Dim solidBrushBackground As New SolidBrush(clsColors.clrSubmenuBG)
         ' The whole strip is filled first and the margin is painted over it; the border is drawn
         ' last so no fill covers it.
         Dim rectBG As New Rectangle(0, 0, e.ToolStrip.Width, e.ToolStrip.Height)
@@ -41,15 +41,15 @@ Public Class clsMenuRenderer
         ' DrawRectangle covers Width + 1 pixels, so subtracting 1 keeps the right edge inside the
         ' strip; a 200-wide strip gives a border spanning x = 0 to 199.
         Dim borderRect As New Rectangle(0, 1, e.ToolStrip.Width - 1, e.ToolStrip.Height - 2)
-        e.Graphics.FillRectangle(solidBrushHighlightGrey, rectBG)
+        e.Graphics.FillRectangle(solidBrushBackground, rectBG)
         e.Graphics.FillRectangle(GraphicsBrush, e.AffectedBounds)
-        e.Graphics.FillRectangle(solidBrushRED, lineRect)
+        e.Graphics.FillRectangle(solidBrushMarginLine, lineRect)
         e.Graphics.FillRectangle(solidBrushWHITE, lineRectWHITE)
         e.Graphics.DrawRectangle(pBorder, borderRect)
         GraphicsBrush.Dispose()
-        solidBrushRED.Dispose()
+        solidBrushMarginLine.Dispose()
         solidBrushWHITE.Dispose()
-        solidBrushHighlightGrey.Dispose()
+        solidBrushBackground.Dispose()
         pBorder.Dispose()
     End Sub
     Protected Overrides Sub OnRenderItemCheck(ByVal e As System.Windows.Forms.ToolStripItemImageRenderEventArgs)

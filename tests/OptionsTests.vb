@@ -55,7 +55,7 @@ Public Class OptionsTests
                 CallPrivate(properties, "frmDriveProperties_Load", properties, EventArgs.Empty)
                 properties.RadioButtonManualDiskGeometry.Checked = True
                 properties.ComboBoxManualGeometrie.Text = "SanDisk CF 256 MB"
-                CallPrivate(properties, "ButtonSetGeometry_Click_1", properties, EventArgs.Empty)
+                CallPrivate(properties, "ButtonSetGeometry_Click", properties, EventArgs.Empty)
                 CallPrivate(properties, "ButtonOK_Click", properties, EventArgs.Empty)
 
                 form.ComboBoxActions.Text = gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).Name
