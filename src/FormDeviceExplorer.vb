@@ -150,12 +150,12 @@ Public Class FormDeviceExplorer
                 Dim fileSize As Long
                 Dim volnum As Integer
                 Dim rc As Integer
-                Dim fstAttr As Integer
-                Dim fstCr As Long
-                Dim fstAcc As Long
-                Dim fldTime As Long
+                Dim attributes As Integer
+                Dim creationTime As Long
+                Dim accessTime As Long
+                Dim writeTime As Long
                 volnum = node.Tag
-                folderItem = "" : rc = 0 : fileSize = 0 : fstCr = 0 : fstAcc = 0 : fldTime = 0
+                folderItem = "" : rc = 0 : fileSize = 0 : creationTime = 0 : accessTime = 0 : writeTime = 0
                 ' Both the listing and the icon lookup work relative to this current volume
                 ' directory. The first FindNext call passes True and later calls pass False; a
                 ' nonzero result ends the loop.
@@ -164,23 +164,23 @@ Public Class FormDeviceExplorer
                 End If
                 ' The filter 128 is the same value stored later as a file item's Tag and tested in
                 ' ActivateListViewItem. The loop handles folders as well, which it tells apart
-                ' through FILE_ATTRIBUTE_DIRECTORY in fstAttr.
-                rc = DI_FindNextVolumeDirEntry(volnum, True, 128, folderItem, fstAttr)
+                ' through FILE_ATTRIBUTE_DIRECTORY in attributes.
+                rc = DI_FindNextVolumeDirEntry(volnum, True, 128, folderItem, attributes)
                 Do Until rc <> 0
-                    DI_GetVolumeDirEntryInfo(volnum, folderItem, fstAttr, fileSize, fstCr, fstAcc, fldTime)
+                    DI_GetVolumeDirEntryInfo(volnum, folderItem, attributes, fileSize, creationTime, accessTime, writeTime)
                     Dim attributesString As String
                     attributesString = ""
-                    If (fstAttr And FILE_ATTRIBUTE_READONLY) = FILE_ATTRIBUTE_READONLY Then attributesString += "R"
-                    If (fstAttr And FILE_ATTRIBUTE_HIDDEN) = FILE_ATTRIBUTE_HIDDEN Then attributesString += "H"
-                    If (fstAttr And FILE_ATTRIBUTE_SYSTEM) = FILE_ATTRIBUTE_SYSTEM Then attributesString += "S"
-                    If (fstAttr And FILE_ATTRIBUTE_ARCHIVE) = FILE_ATTRIBUTE_ARCHIVE Then attributesString += "A"
+                    If (attributes And FILE_ATTRIBUTE_READONLY) = FILE_ATTRIBUTE_READONLY Then attributesString += "R"
+                    If (attributes And FILE_ATTRIBUTE_HIDDEN) = FILE_ATTRIBUTE_HIDDEN Then attributesString += "H"
+                    If (attributes And FILE_ATTRIBUTE_SYSTEM) = FILE_ATTRIBUTE_SYSTEM Then attributesString += "S"
+                    If (attributes And FILE_ATTRIBUTE_ARCHIVE) = FILE_ATTRIBUTE_ARCHIVE Then attributesString += "A"
                     Dim fileTimeString As String
-                    ' fldTime is read as a UTC Windows file time. FromFileTimeUtc throws on a
+                    ' writeTime is read as a UTC Windows file time. FromFileTimeUtc throws on a
                     ' negative value, which ends the whole listing through the Catch.
-                    fileTimeString = DateTime.FromFileTimeUtc(fldTime)
+                    fileTimeString = DateTime.FromFileTimeUtc(writeTime)
 
-                    If (fstAttr And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
-                        AddNewFileListNode(folderItem, FILE_ATTRIBUTE_DIRECTORY, 0, "", 0, fileTimeString, fldTime, attributesString, attributesString)
+                    If (attributes And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
+                        AddNewFileListNode(folderItem, FILE_ATTRIBUTE_DIRECTORY, 0, "", 0, fileTimeString, writeTime, attributesString, attributesString)
                     Else
                         Dim filePath As String
                         Dim fs As FileStream
@@ -200,7 +200,7 @@ Public Class FormDeviceExplorer
                         ImageListFileIcons.Images.Add(myIcon)
                         myIcon.Dispose()
                         'Add the file entry together with the information
-                        AddNewFileListNode(folderItem, 128, imageCounter, Math.Round(fileSize / 1024, 2) & " " & "KB", fileSize, fileTimeString, fldTime, attributesString, attributesString)
+                        AddNewFileListNode(folderItem, 128, imageCounter, Math.Round(fileSize / 1024, 2) & " " & "KB", fileSize, fileTimeString, writeTime, attributesString, attributesString)
                         imageCounter = imageCounter + 1
                         ' The placeholder file is deleted right after its icon is read, so it does
                         ' not stay in the working folder.
@@ -208,7 +208,7 @@ Public Class FormDeviceExplorer
                             File.Delete(filePath)
                         End If
                     End If
-                    rc = DI_FindNextVolumeDirEntry(volnum, False, 128, folderItem, fstAttr)
+                    rc = DI_FindNextVolumeDirEntry(volnum, False, 128, folderItem, attributes)
                 Loop
             Else
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
@@ -297,7 +297,7 @@ Public Class FormDeviceExplorer
         Dim fullPath As String
         Dim nodeVolNum As Integer
         Dim rc As Integer
-        Dim fstAttr As Integer
+        Dim attributes As Integer
         Try
             If node.Tag = PARTITION_TYPE_NOT_SUPPORTED Then Exit Sub
             If node.Tag = DEVICE_ROOT_TAG Then Exit Sub
@@ -312,7 +312,7 @@ Public Class FormDeviceExplorer
                 If DI_SetCurrentVolumeDir(nodeVolNum, fullPath) <> 0 Then
                     Throw New ApplicationException("Can not set current volume directory")
                 End If
-                rc = DI_FindNextVolumeDirEntry(nodeVolNum, True, FILE_ATTRIBUTE_DIRECTORY, folderItem, fstAttr)
+                rc = DI_FindNextVolumeDirEntry(nodeVolNum, True, FILE_ATTRIBUTE_DIRECTORY, folderItem, attributes)
                 Do Until rc <> 0
                     Dim newnode As TreeNode
                     newnode = New TreeNode(folderItem)
@@ -321,7 +321,7 @@ Public Class FormDeviceExplorer
                     newnode.ImageKey = "Folder"
                     newnode.SelectedImageKey = "FolderOpen"
                     node.Nodes.Add(newnode)
-                    rc = DI_FindNextVolumeDirEntry(nodeVolNum, False, FILE_ATTRIBUTE_DIRECTORY, folderItem, fstAttr)
+                    rc = DI_FindNextVolumeDirEntry(nodeVolNum, False, FILE_ATTRIBUTE_DIRECTORY, folderItem, attributes)
                 Loop
                 DI_CloseDiskImage()
             Else
@@ -341,24 +341,24 @@ Public Class FormDeviceExplorer
     ''' </summary>
     Public Sub RefreshVolumes()
         Dim rc As Integer
-        Dim blocks As Long
-        Dim blockSize As Long
+        Dim dataSize As Long
+        Dim freeSize As Long
         Try
-            Dim diskEncrypted As Integer
-            Dim diskOpenRc As Integer
+            Dim mediaType As Integer
+            Dim logicalDrives As Integer
             Dim diskSize As Long
             Dim partitions As Integer
             Dim heads As Integer
-            Dim cylinders As Integer
-            Dim sectors As Integer
+            Dim sectorsPerTrack As Integer
+            Dim bytesPerSector As Integer
             Dim PartNum As Integer
-            Dim partStart As Long
-            Dim partLength As Long
+            Dim partitionSize As Long
+            Dim volumeSize As Long
             Dim partID As Integer
             Dim volName As String
-            Dim volId As Integer
-            diskEncrypted = 0 : diskOpenRc = 0 : diskSize = 0 : heads = 0 : cylinders = 0 : sectors = 0 : partitions = 0 :  _
-                volId = 0 : volName = "" : PartNum = 0 : rc = 0
+            Dim volumeFormat As Integer
+            mediaType = 0 : logicalDrives = 0 : diskSize = 0 : heads = 0 : sectorsPerTrack = 0 : bytesPerSector = 0 : partitions = 0 :  _
+                volumeFormat = 0 : volName = "" : PartNum = 0 : rc = 0
             TreeView.Nodes.Clear()
             Dim deviceNode As New TreeNode
             deviceNode.Text = gLocalize.GetString("Device")
@@ -367,12 +367,12 @@ Public Class FormDeviceExplorer
             deviceNode.Tag = DEVICE_ROOT_TAG
             TreeView.Nodes.Add(deviceNode)
             If DI_OpenDiskImage(mDiskNum, True, True) = 0 Then
-                If DI_GetDiskInfo(mDiskNum, diskEncrypted, diskOpenRc, diskSize, heads, cylinders, sectors, partitions) = 0 Then
+                If DI_GetDiskInfo(mDiskNum, mediaType, logicalDrives, diskSize, heads, sectorsPerTrack, bytesPerSector, partitions) = 0 Then
                     For PartNum = 0 To partitions - 1
-                        partID = 0 : partStart = 0 : partLength = 0
+                        partID = 0 : partitionSize = 0 : volumeSize = 0
                         ' A failure ends the listing. The Catch below shows it, and the tree
                         ' keeps only the volumes added so far.
-                        rc = DI_GetPartitionInfo(PartNum, partID, partStart, partLength)
+                        rc = DI_GetPartitionInfo(PartNum, partID, partitionSize, volumeSize)
                         If rc <> 0 Then
                             Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo") & "Error:" & CStr(rc))
                         End If
@@ -387,7 +387,7 @@ Public Class FormDeviceExplorer
                                 TreeNodeIconKey = "Volume"
                             End If
                             'Test if the volume has computer access
-                            rc = DI_GetVolumeInfo(PartNum, volId, volName, blocks, blockSize)
+                            rc = DI_GetVolumeInfo(PartNum, volumeFormat, volName, dataSize, freeSize)
                             If volName = "" Then
                                 volName = gLocalize.GetString("NoName")
                             End If
@@ -1307,7 +1307,7 @@ Public Class FormDeviceExplorer
 
             Dim fhelper As FileAndFolderHelper
             Dim returnCode As Integer
-            Dim diskEncr As Integer, diskSize As Long, diskBlockSize As Integer, partCount As Integer, heads As Integer, cylinders As Integer, sectors As Integer
+            Dim mediaType As Integer, diskSize As Long, logicalDrives As Integer, partCount As Integer, heads As Integer, sectorsPerTrack As Integer, bytesPerSector As Integer
             returnCode = 0
             Dim Vol As VolumeID 'This volume information will be filled afterwards
             Dim volumes As New Collection
@@ -1348,7 +1348,7 @@ Public Class FormDeviceExplorer
             End If
 
             'First get all information stored in a collection.
-            If DI_GetDiskInfo(diskNum, diskEncr, diskBlockSize, diskSize, heads, cylinders, sectors, partCount) <> 0 Then
+            If DI_GetDiskInfo(diskNum, mediaType, logicalDrives, diskSize, heads, sectorsPerTrack, bytesPerSector, partCount) <> 0 Then
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetDiskInfo"))
             End If
 
@@ -1357,10 +1357,10 @@ Public Class FormDeviceExplorer
             ' themselves.
             For PartNum As Integer = 0 To partCount - 1
                 Dim partType As Integer
-                Dim partStart As Long
-                Dim partLength As Long
+                Dim partitionSize As Long
+                Dim volumeSize As Long
                 FoldersInVolume.Clear()
-                If DI_GetPartitionInfo(PartNum, partType, partStart, partLength) <> 0 Then
+                If DI_GetPartitionInfo(PartNum, partType, partitionSize, volumeSize) <> 0 Then
                     Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo"))
                 End If
                 ' One unsupported partition stops the whole copy before any file is written,
@@ -1368,14 +1368,14 @@ Public Class FormDeviceExplorer
                 If FormMain.EOI_IsPartitionTypeSupported(partType) = False Then
                     Throw New ApplicationException(gLocalize.GetString("DeviceContainsNotSupportedPartitions"))
                 End If
-                If partLength > 0 Then
-                    Dim volId As Integer
+                If volumeSize > 0 Then
+                    Dim volumeFormat As Integer
                     Dim volumeName As String
-                    Dim blocks As Long
-                    Dim blockSize As Long
-                    volId = 0 : volumeName = "" : blocks = 0 : blockSize = 0
+                    Dim dataSize As Long
+                    Dim freeSize As Long
+                    volumeFormat = 0 : volumeName = "" : dataSize = 0 : freeSize = 0
 
-                    returnCode = DI_GetVolumeInfo(PartNum, volId, volumeName, blocks, blockSize)
+                    returnCode = DI_GetVolumeInfo(PartNum, volumeFormat, volumeName, dataSize, freeSize)
                     If volumeName = "" Then
                         ' An empty volume name becomes "Volume0", "Volume1" and so on, and is used
                         ' as the subfolder name.
@@ -1432,7 +1432,7 @@ Public Class FormDeviceExplorer
 
             Dim fhelper As FileAndFolderHelper
             Dim returnCode As Integer
-            Dim diskEncr As Integer, diskSize As Long, diskBlockSize As Integer, partCount As Integer, heads As Integer, cylinders As Integer, sectors As Integer
+            Dim mediaType As Integer, diskSize As Long, logicalDrives As Integer, partCount As Integer, heads As Integer, sectorsPerTrack As Integer, bytesPerSector As Integer
             returnCode = 0
             If Not DestFolder.EndsWith("\") Then
                 DestFolder = DestFolder + "\"
@@ -1459,24 +1459,24 @@ Public Class FormDeviceExplorer
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
             End If
             'First get all information stored in a collection.
-            If DI_GetDiskInfo(diskNum, diskEncr, diskBlockSize, diskSize, heads, cylinders, sectors, partCount) <> 0 Then
+            If DI_GetDiskInfo(diskNum, mediaType, logicalDrives, diskSize, heads, sectorsPerTrack, bytesPerSector, partCount) <> 0 Then
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetDiskInfo"))
             End If
             Dim partType As Integer
-            Dim partStart As Long
-            Dim partLength As Long
+            Dim partitionSize As Long
+            Dim volumeSize As Long
             FoldersInVolume.Clear()
             ' VolumeNum is used as the partition index, the same numbering as the tree node tags.
-            If DI_GetPartitionInfo(VolumeNum, partType, partStart, partLength) <> 0 Then
+            If DI_GetPartitionInfo(VolumeNum, partType, partitionSize, volumeSize) <> 0 Then
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo"))
             End If
-            If partLength > 0 Then
-                Dim VolumeId As Integer
+            If volumeSize > 0 Then
+                Dim volumeFormat As Integer
                 Dim volumeName As String
-                Dim blocks As Long
-                Dim blockSize As Long
-                VolumeId = 0 : volumeName = "" : blocks = 0 : blockSize = 0
-                returnCode = DI_GetVolumeInfo(VolumeNum, VolumeId, volumeName, blocks, blockSize)
+                Dim dataSize As Long
+                Dim freeSize As Long
+                volumeFormat = 0 : volumeName = "" : dataSize = 0 : freeSize = 0
+                returnCode = DI_GetVolumeInfo(VolumeNum, volumeFormat, volumeName, dataSize, freeSize)
                 If volumeName = "" Then
                     volumeName = "Volume" & VolumeNum
                 End If
@@ -1512,7 +1512,7 @@ Public Class FormDeviceExplorer
 
             Dim fhelper As FileAndFolderHelper
             Dim returnCode As Integer
-            Dim diskEncr As Integer, diskSize As Long, diskBlockSize As Integer, partCount As Integer, heads As Integer, cylinders As Integer, sectors As Integer
+            Dim mediaType As Integer, diskSize As Long, logicalDrives As Integer, partCount As Integer, heads As Integer, sectorsPerTrack As Integer, bytesPerSector As Integer
             returnCode = 0
             If Not DestFolder.EndsWith("\") Then
                 DestFolder = DestFolder + "\"
@@ -1535,23 +1535,23 @@ Public Class FormDeviceExplorer
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
             End If
             'First get all information stored in a collection.
-            If DI_GetDiskInfo(diskNum, diskEncr, diskBlockSize, diskSize, heads, cylinders, sectors, partCount) <> 0 Then
+            If DI_GetDiskInfo(diskNum, mediaType, logicalDrives, diskSize, heads, sectorsPerTrack, bytesPerSector, partCount) <> 0 Then
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetDiskInfo"))
             End If
             Dim partType As Integer
-            Dim partStart As Long
-            Dim partLength As Long
+            Dim partitionSize As Long
+            Dim volumeSize As Long
             FoldersInVolume.Clear()
-            If DI_GetPartitionInfo(VolumeNum, partType, partStart, partLength) <> 0 Then
+            If DI_GetPartitionInfo(VolumeNum, partType, partitionSize, volumeSize) <> 0 Then
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo"))
             End If
-            If partLength > 0 Then
-                Dim VolumeId As Integer
+            If volumeSize > 0 Then
+                Dim volumeFormat As Integer
                 Dim volumeName As String
-                Dim blocks As Long
-                Dim blockSize As Long
-                VolumeId = 0 : volumeName = "" : blocks = 0 : blockSize = 0
-                returnCode = DI_GetVolumeInfo(VolumeNum, VolumeId, volumeName, blocks, blockSize)
+                Dim dataSize As Long
+                Dim freeSize As Long
+                volumeFormat = 0 : volumeName = "" : dataSize = 0 : freeSize = 0
+                returnCode = DI_GetVolumeInfo(VolumeNum, volumeFormat, volumeName, dataSize, freeSize)
                 If volumeName = "" Then
                     volumeName = "Volume" & VolumeNum
                 End If
@@ -1582,7 +1582,7 @@ Public Class FormDeviceExplorer
                                               ByVal BaseFolder As String)
 
         Dim returnCode As Integer
-        Dim fstAttr As Integer
+        Dim attributes As Integer
         Dim result As String
         Dim AllFolders As New Collection
         result = ""
@@ -1592,11 +1592,11 @@ Public Class FormDeviceExplorer
             BaseFolder = BaseFolder & "\"
         End If
         returnCode = DI_SetCurrentVolumeDir(VolumeNum, BaseFolder)
-        returnCode = DI_FindNextVolumeDirEntry(VolumeNum, True, FILE_ATTRIBUTE_DIRECTORY, result, fstAttr)
+        returnCode = DI_FindNextVolumeDirEntry(VolumeNum, True, FILE_ATTRIBUTE_DIRECTORY, result, attributes)
         Do Until returnCode <> 0
             FoldersInVolume.Add(BaseFolder & result)
             AllFolders.Add(BaseFolder & result)
-            returnCode = DI_FindNextVolumeDirEntry(VolumeNum, False, FILE_ATTRIBUTE_DIRECTORY, result, fstAttr)
+            returnCode = DI_FindNextVolumeDirEntry(VolumeNum, False, FILE_ATTRIBUTE_DIRECTORY, result, attributes)
         Loop
         For Each folders As Object In AllFolders
             CollectAllFoldersFromVolumeEx(VolumeNum, folders.ToString)
@@ -1710,12 +1710,12 @@ Public Class FormDeviceExplorer
         Dim totalPercent As Double
         Dim returnCode As Integer
         Dim item As String
-        Dim fstAttr As Integer
+        Dim attributes As Integer
         Dim fileSize As Long
-        Dim fstCr As Long
-        Dim fstAcc As Long
-        Dim fldTime As Long
-        returnCode = 0 : item = "" : fileSize = 0 : fstCr = 0 : fstAcc = 0 : fldTime = 0
+        Dim creationTime As Long
+        Dim accessTime As Long
+        Dim writeTime As Long
+        returnCode = 0 : item = "" : fileSize = 0 : creationTime = 0 : accessTime = 0 : writeTime = 0
 
         Dim threadHelper As New ThreadHelper
         Dim args As ThreadArgsCopyFiles = e.Argument
@@ -1801,12 +1801,12 @@ Public Class FormDeviceExplorer
 
             ' Subfolders found by this listing are only created empty here. Their files are copied
             ' when their own entry in args.Folders is processed.
-            returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, True, 128, item, fstAttr)
+            returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, True, 128, item, attributes)
             Do Until returnCode <> 0
                 If threadHelper.ThreadHelperCheckForCancel(sender, e) = True Then
                     Exit Sub
                 End If
-                DI_GetVolumeDirEntryInfo(args.VolumeNum, item, fstAttr, fileSize, fstCr, fstAcc, fldTime)
+                DI_GetVolumeDirEntryInfo(args.VolumeNum, item, attributes, fileSize, creationTime, accessTime, writeTime)
 
                 ' Each entry name is checked before anything is created or overwritten under its
                 ' name.
@@ -1814,7 +1814,7 @@ Public Class FormDeviceExplorer
                     Throw New ApplicationException(gLocalize.GetString("CopyError") & folderCoppy & item)
                 End If
 
-                If (fstAttr And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
+                If (attributes And FILE_ATTRIBUTE_DIRECTORY) = FILE_ATTRIBUTE_DIRECTORY Then
                     If Not Directory.Exists(folderCoppy & item) Then
                         Directory.CreateDirectory(folderCoppy & item)
                     End If
@@ -1836,7 +1836,7 @@ Public Class FormDeviceExplorer
                         threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CopyError") & destFile)
                     End If
                 End If
-                returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, False, 128, item, fstAttr)
+                returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, False, 128, item, attributes)
             Loop
             DI_ProgressFuncReset()
             totalPercent = totalPercent + incPercent
