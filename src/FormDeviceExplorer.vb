@@ -606,19 +606,19 @@ Public Class FormDeviceExplorer
             Exit Sub
         End If
         ' Whole-device copy is offered only when no volume node is tagged
-        ' PARTITION_TYPE_NOT_SUPPORTED. Despite its name, the flag turns False if any volume is
+        ' PARTITION_TYPE_NOT_SUPPORTED. The flag turns False if any volume is
         ' unusable. A root with no volumes keeps it True.
         If e.Node.Tag = DEVICE_ROOT_TAG Then
-            'Test if we have at least one valid volume
-            Dim hasOneValidVolume As Boolean
+            'Test if all volumes are usable
+            Dim allVolumesUsable As Boolean
             Dim volumeNode As TreeNode
-            hasOneValidVolume = True
+            allVolumesUsable = True
             For Each volumeNode In e.Node.Nodes
                 If volumeNode.Tag = PARTITION_TYPE_NOT_SUPPORTED Then
-                    hasOneValidVolume = False
+                    allVolumesUsable = False
                 End If
             Next
-            If hasOneValidVolume = True Then
+            If allVolumesUsable = True Then
                 GUIConfigureContextMenu(False, False, True, False, False, "", False, False)
             Else
                 GUIConfigureContextMenu(False, False, False, False, False, "", False, False)
@@ -792,13 +792,13 @@ Public Class FormDeviceExplorer
     End Sub
 
     ''' <summary>
-    ''' The parameters are untyped and hide the fields of the same name; mSelectedDirectory is still
-    ''' the field. The folder question is asked once for the destination. After that, existing files
-    ''' are deleted and overwritten without asking.
+    ''' The parameters are untyped; the source folder is the field mSelectedDirectory. The folder
+    ''' question is asked once for the destination. After that, existing files are deleted and
+    ''' overwritten without asking.
     ''' </summary>
-    Private Sub CopyListViewItemsToHardDisk(ByVal mDiskNum, _
-                                            ByVal mExtractedDiskImageFileName, _
-                                            ByVal mSelectedVolumeNumber, _
+    Private Sub CopyListViewItemsToHardDisk(ByVal diskNum, _
+                                            ByVal diskImageFileName, _
+                                            ByVal volumeNum, _
                                             ByVal DestinationFolder)
         Dim item As ListViewItem
         Dim ResultRc As Integer
@@ -839,11 +839,11 @@ Public Class FormDeviceExplorer
                     ' per-folder prompts and no success message. CopyFolderToHardDisk catches all
                     ' of its own exceptions, including cancel, so the loop goes on with the next
                     ' item.
-                    CopyFolderToHardDisk(mDiskNum, mExtractedDiskImageFileName, mSelectedVolumeNumber, (mSelectedDirectory & item.Text), DestinationFolder, False, False)
+                    CopyFolderToHardDisk(diskNum, diskImageFileName, volumeNum, (mSelectedDirectory & item.Text), DestinationFolder, False, False)
                 Else
 
                     DI_ProgressFuncReset()
-                    If DI_OpenDiskImage(mDiskNum, True, True) <> 0 Then
+                    If DI_OpenDiskImage(diskNum, True, True) <> 0 Then
                         Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
                     End If
 
@@ -856,7 +856,7 @@ Public Class FormDeviceExplorer
                         fileHelper.KillFile(DestinationFolder & item.Text)
                     End If
 
-                    ResultRc = DI_CopyFileFromVolume(mSelectedVolumeNumber, DestinationFolder & item.Text, (mSelectedDirectory & item.Text), True)
+                    ResultRc = DI_CopyFileFromVolume(volumeNum, DestinationFolder & item.Text, (mSelectedDirectory & item.Text), True)
                     If ResultRc = -2146959355 Then
                         Throw New ApplicationException(gLocalize.GetString("AccessDenied") & DestinationFolder & item.Text)
                     End If
@@ -886,7 +886,7 @@ Public Class FormDeviceExplorer
     End Sub
 
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonCopyFromVolume.Click
+    Private Sub ToolStripButtonCopyFromVolume_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonCopyFromVolume.Click
         CopyItemToHardDisk()
     End Sub
 
@@ -1188,7 +1188,7 @@ Public Class FormDeviceExplorer
         End Try
     End Sub
 
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemDelete.Click
+    Private Sub ToolStripMenuItemDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemDelete.Click
         Try
             DeleteFileOrFolder()
         Catch ex As Exception
@@ -1269,7 +1269,7 @@ Public Class FormDeviceExplorer
         ListView.ListViewItemSorter = lvwColumnSorter
     End Sub
 
-    Private Sub DeleteToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenuItemDelete.Click
+    Private Sub ContextMenuItemDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenuItemDelete.Click
         Try
             DeleteFileOrFolder()
         Catch ex As Exception
@@ -1277,7 +1277,7 @@ Public Class FormDeviceExplorer
         End Try
     End Sub
 
-    Private Sub NewFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenuItemNewFolder.Click
+    Private Sub ContextMenuItemNewFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContextMenuItemNewFolder.Click
         Try
             NewFolder()
         Catch ex As Exception
@@ -1722,7 +1722,7 @@ Public Class FormDeviceExplorer
         Dim incPercent As Double = 100.0 / args.Folders.Count
         totalPercent = 0.0
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
-        Dim folders As String
+        Dim currentFolder As String
         Dim folderCoppy As String
         Dim VolumeDestFolder As String
 
@@ -1749,10 +1749,10 @@ Public Class FormDeviceExplorer
             Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
         End If
         For Each folderObject As Object In args.Folders
-            folders = folderObject.ToString
-            returnCode = DI_SetCurrentVolumeDir(args.VolumeNum, folders)
+            currentFolder = folderObject.ToString
+            returnCode = DI_SetCurrentVolumeDir(args.VolumeNum, currentFolder)
             If returnCode <> 0 Then
-                threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotSetTheVolumeDir") & "Error=" & CStr(returnCode) & ", Folder=" & folders)
+                threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotSetTheVolumeDir") & "Error=" & CStr(returnCode) & ", Folder=" & currentFolder)
             End If
             ' Cancel is checked between folders and between entries, so a single file copy is
             ' never interrupted.
@@ -1762,7 +1762,7 @@ Public Class FormDeviceExplorer
             'Create the destination folder
             folderCoppy = ""
             Dim folder As String
-            folder = folders
+            folder = currentFolder
             If folder.StartsWith("\") = True Then
                 folder = folder.Substring(1)
             End If
@@ -1777,16 +1777,16 @@ Public Class FormDeviceExplorer
                 End If
             Else
                 Dim fhelp As New FileAndFolderHelper
-                Dim pp As String
+                Dim parentFolder As String
                 ' When the parent of BaseFolder is the volume root, the folder keeps its whole
-                ' path. Otherwise Len(pp) leading characters are cut from the path, after its
-                ' leading "\" has been removed.
-                pp = CStr(fhelp.ParentFolder(args.BaseFolder))
-                If pp = "\" Then
+                ' path. Otherwise Len(parentFolder) leading characters are cut from the path, after
+                ' its leading "\" has been removed.
+                parentFolder = CStr(fhelp.ParentFolder(args.BaseFolder))
+                If parentFolder = "\" Then
                     'BaseFolder is in the volume root
                     folderCoppy = args.DestinationFolder & folder
                 Else
-                    folderCoppy = args.DestinationFolder & folder.Remove(0, Len(pp))
+                    folderCoppy = args.DestinationFolder & folder.Remove(0, Len(parentFolder))
                 End If
             End If
             If folderCoppy.EndsWith("\") = False Then
