@@ -175,7 +175,7 @@ Public Class FormProgressDeviceAccess
     ''' Runs on every close, including after success. It stops the worker, polling and copy, then
     ''' clears the taskbar bar so no stale progress stays visible.
     ''' </summary>
-    Private Sub FormProgressInstallCF_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormProgressDeviceAccess_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not IsNothing(mBackgroundWorker) Then
             ' Beendet vorhandene BackgroundWorker
             mBackgroundWorker.CancelAsync()
@@ -194,7 +194,7 @@ Public Class FormProgressDeviceAccess
 
     End Sub
 
-    Private Sub FormProgressInstallCF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormProgressDeviceAccess_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The designer enables the timer at start, so it is stopped here until
         ' SingleProgressWatchStart.
         Me.Timer.Stop()

@@ -8,7 +8,7 @@ Friend Class FormProgressRefreshDriveList
 
     End Sub
 
-    Private Sub frmRefreshTargetDrives_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FormProgressRefreshDriveList_Load(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Clears text and progress left from an earlier scan.
         Me.LabelStatus.Text = ""
         Me.ProgressBar.Value = 0
@@ -27,7 +27,7 @@ Friend Class FormProgressRefreshDriveList
         ButtonCancel.Enabled = False
     End Sub
 
-    Private Sub frmProgressRefreshDriveList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormProgressRefreshDriveList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' The drive scan starts only after the dialog is visible.
         My.Forms.FormMain.BackgroundWorkerRefreshDriveList.RunWorkerAsync()
     End Sub

@@ -116,10 +116,10 @@ Public Class FormStartFile
 
     Private Sub BackgroundWorkerStartFile_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerStartFile.DoWork
         Dim fileAttrib As FileAttributes
-        Dim CDate_Renamed As Date
+        Dim originalWriteTime As Date
         Dim helper = New ThreadHelper()
         Dim lngError As Integer
-        Dim CDate1 As DateTime
+        Dim currentWriteTime As DateTime
         Dim prStartProcess As Process = Nothing
         Dim psiprocessStartInfo As ProcessStartInfo
         Dim strDestinationFile As String
@@ -159,7 +159,7 @@ Public Class FormStartFile
                 ' Atribute des File sichern
                 fileAttrib = File.GetAttributes(strDestinationFile)
                 ' Modifikationseit des Files sichern
-                CDate_Renamed = File.GetLastWriteTimeUtc(strDestinationFile)
+                originalWriteTime = File.GetLastWriteTimeUtc(strDestinationFile)
                 File.SetAttributes(strDestinationFile, FileAttributes.Normal)
             End If
             If helper.ThreadHelperCheckForCancel(sender, e) Then
@@ -224,9 +224,9 @@ Public Class FormStartFile
                 Exit Sub
             End If
             ' Dateidatum abfragen
-            CDate1 = File.GetLastWriteTimeUtc(strDestinationFile)
+            currentWriteTime = File.GetLastWriteTimeUtc(strDestinationFile)
             ' Prüfen, ob Dateidatum gleich geblieben ist
-            If CDate1 = CDate_Renamed Then
+            If currentWriteTime = originalWriteTime Then
                 ' nein -> Zurück
                 Exit Sub
             End If
@@ -274,21 +274,21 @@ Public Class FormStartFile
     ''' </summary>
     Private Function SeachVerbProcessStartInfo(ByVal FileName As String, ByVal SearchVerb As String) As String
         ' Demonstrate the Verbs property.
-        Dim FileInfo As New ProcessStartInfo()
-        Dim verbsList As String
+        Dim startInfo As ProcessStartInfo
+        Dim verb As String
         Dim strResult As String
-        FileInfo = New ProcessStartInfo(FileName)
+        startInfo = New ProcessStartInfo(FileName)
         strResult = Nothing
-        For Each verbsList In FileInfo.Verbs
-            If verbsList.ToUpper = SearchVerb.ToUpper Then
-                strResult = verbsList
+        For Each verb In startInfo.Verbs
+            If verb.ToUpper = SearchVerb.ToUpper Then
+                strResult = verb
                 Exit For
             End If
         Next
         If strResult = Nothing Then
-            For Each verbsList In FileInfo.Verbs
-                If InStr(verbsList.ToUpper, SearchVerb.ToUpper, CompareMethod.Text) > 0 Then
-                    strResult = verbsList
+            For Each verb In startInfo.Verbs
+                If InStr(verb.ToUpper, SearchVerb.ToUpper, CompareMethod.Text) > 0 Then
+                    strResult = verb
                     Exit For
                 End If
             Next

@@ -26,11 +26,11 @@ Public Class ServiceHelper
         Try
             ' Each wait gets its own 30 seconds, so a call can block for about a minute.
             Dim timeout As New TimeSpan(0, 0, 30)
-            Using SPCommService As New ServiceController(serviceName)
-                SPCommService.Stop()
-                SPCommService.WaitForStatus(ServiceControllerStatus.Stopped, timeout)
-                SPCommService.Start()
-                SPCommService.WaitForStatus(ServiceControllerStatus.Running, timeout)
+            Using service As New ServiceController(serviceName)
+                service.Stop()
+                service.WaitForStatus(ServiceControllerStatus.Stopped, timeout)
+                service.Start()
+                service.WaitForStatus(ServiceControllerStatus.Running, timeout)
                 Return True
             End Using
         Catch tmoex As TimeoutException
