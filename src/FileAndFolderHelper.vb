@@ -30,8 +30,7 @@ Public Class FileAndFolderHelper
     Public Function ParentFolder(ByVal folder As String)
         'Return the parent folder of the one supplied
         If folder.EndsWith("\") Then
-            Dim length As Integer = Len(folder)
-            folder = Left(folder, length - 1)
+            folder = Left(folder, Len(folder) - 1)
         End If
         Dim LastSeparator As Integer = InStrRev(folder, "\") - 1
         If LastSeparator <= 0 Then
@@ -143,12 +142,12 @@ Public Class FileAndFolderHelper
         End If
         subFolders = IO.Directory.GetDirectories(baseFolder)
         For Each subFolder In subFolders
-            allFolders.Add(CStr(subFolder))
+            allFolders.Add(subFolder)
         Next
 
         'Recurse nested folders:
         For Each subFolder In subFolders
-            CollectAllFolders(allFolders, subFolder.ToString)
+            CollectAllFolders(allFolders, subFolder)
         Next
     End Sub
 
@@ -224,21 +223,21 @@ Public Class FileAndFolderHelper
         For Each sourceFile As String In sourceFiles
             ' Attributes are saved before clearing so a read-only source can be moved, then
             ' restored on the moved file.
-            Dim Attributes As System.IO.FileAttributes = System.IO.File.GetAttributes(sourceFile.ToString)
-            IO.File.SetAttributes(sourceFile.ToString, IO.FileAttributes.Normal)
+            Dim Attributes As System.IO.FileAttributes = System.IO.File.GetAttributes(sourceFile)
+            IO.File.SetAttributes(sourceFile, IO.FileAttributes.Normal)
             'must map the targetfile name to the sourcefile name:
-            targetFileName = targetFolder & IO.Path.GetFileName(sourceFile.ToString)
+            targetFileName = targetFolder & IO.Path.GetFileName(sourceFile)
             If System.IO.File.Exists(targetFileName) Then
                 'because File.Move will not overwrite an existing file, need to kill it first:
                 KillFile(targetFileName)
             End If
-            IO.File.Move(sourceFile.ToString, targetFileName)
+            IO.File.Move(sourceFile, targetFileName)
             IO.File.SetAttributes(targetFileName, Attributes)
         Next
 
         Dim subFoldersMoveTo As String
         For Each subFolder As String In subFolders
-            subFoldersMoveTo = targetFolder & IO.Path.GetFileName(subFolder.ToString)
+            subFoldersMoveTo = targetFolder & IO.Path.GetFileName(subFolder)
             ' An existing folder of the same name is deleted whole, not merged. If KillFolder
             ' fails it only shows a message, and Directory.Move then throws because the target
             ' still exists.
@@ -246,7 +245,7 @@ Public Class FileAndFolderHelper
                 'because Directory.Move will not overwrite an existing folder, need to kill it first:
                 KillFolder(subFoldersMoveTo, True)
             End If
-            IO.Directory.Move(subFolder.ToString, subFoldersMoveTo)
+            IO.Directory.Move(subFolder, subFoldersMoveTo)
         Next
         ' Non-recursive delete: it throws if anything was left in the source.
         IO.Directory.Delete(sourceFolder)

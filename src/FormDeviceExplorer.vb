@@ -162,10 +162,10 @@ Public Class FormDeviceExplorer
                 If DI_SetCurrentVolumeDir(volnum, fullPath) <> 0 Then
                     Throw New ApplicationException("Can not set current volume directory")
                 End If
-                ' The filter 128 is the same value stored later as a file item's Tag and tested in
-                ' ActivateListViewItem. The loop handles folders as well, which it tells apart
-                ' through FILE_ATTRIBUTE_DIRECTORY in attributes.
-                rc = DI_FindNextVolumeDirEntry(volnum, True, 128, folderItem, attributes)
+                ' The filter FILE_ATTRIBUTE_NORMAL is the same value stored later as a file item's
+                ' Tag and tested in ActivateListViewItem. The loop handles folders as well, which it
+                ' tells apart through FILE_ATTRIBUTE_DIRECTORY in attributes.
+                rc = DI_FindNextVolumeDirEntry(volnum, True, FILE_ATTRIBUTE_NORMAL, folderItem, attributes)
                 Do Until rc <> 0
                     DI_GetVolumeDirEntryInfo(volnum, folderItem, attributes, fileSize, creationTime, accessTime, writeTime)
                     Dim attributesString As String
@@ -200,7 +200,7 @@ Public Class FormDeviceExplorer
                         ImageListFileIcons.Images.Add(myIcon)
                         myIcon.Dispose()
                         'Add the file entry together with the information
-                        AddNewFileListNode(folderItem, 128, imageCounter, Math.Round(fileSize / 1024, 2) & " " & "KB", fileSize, fileTimeString, writeTime, attributesString, attributesString)
+                        AddNewFileListNode(folderItem, FILE_ATTRIBUTE_NORMAL, imageCounter, Math.Round(fileSize / 1024, 2) & " " & "KB", fileSize, fileTimeString, writeTime, attributesString, attributesString)
                         imageCounter = imageCounter + 1
                         ' The placeholder file is deleted right after its icon is read, so it does
                         ' not stay in the working folder.
@@ -208,7 +208,7 @@ Public Class FormDeviceExplorer
                             File.Delete(filePath)
                         End If
                     End If
-                    rc = DI_FindNextVolumeDirEntry(volnum, False, 128, folderItem, attributes)
+                    rc = DI_FindNextVolumeDirEntry(volnum, False, FILE_ATTRIBUTE_NORMAL, folderItem, attributes)
                 Loop
             Else
                 Throw New ApplicationException(gLocalize.GetString("CanNotOpenDiskImage"))
@@ -374,14 +374,14 @@ Public Class FormDeviceExplorer
                         ' keeps only the volumes added so far.
                         rc = DI_GetPartitionInfo(PartNum, partID, partitionSize, volumeSize)
                         If rc <> 0 Then
-                            Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo") & "Error:" & CStr(rc))
+                            Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo") & "Error:" & rc)
                         End If
                         If FormMain.EOI_IsPartitionTypeSupported(partID) = True Then
                             Dim TreeNodeIconKey As String
                             TreeNodeIconKey = ""
                             ' These partition IDs only change the icon; the volume stays
                             ' browsable.
-                            If partID = &H16 Or partID = &H14 Or partID = &H1C Or partID = &H11 Or partID = &H1E Or partID = &H1B Then
+                            If partID = PARTITION_FAT_16_HIDDEN_BIGGER32 Or partID = PARTITION_FAT_16_HIDDEN_SMALLER32 Or partID = PARTITION_FAT_32_XINT13_HIDDEN Or partID = PARTITION_FAT_12_HIDDEN Or partID = &H1E Or partID = PARTITION_FAT_32_HIDDEN Then
                                 TreeNodeIconKey = "VolumeHidden"
                             Else
                                 TreeNodeIconKey = "Volume"
@@ -1045,8 +1045,8 @@ Public Class FormDeviceExplorer
             ' A node moved onto a folder item by an earlier click goes back to the shown folder.
             If mSelectedDirectoryNode IsNot Nothing AndAlso NodeGetDirectory(mSelectedDirectoryNode).TrimEnd("\"c) & "\" <> mSelectedDirectory Then mSelectedDirectoryNode = mSelectedDirectoryNode.Parent
             If ListView.SelectedItems.Count = 1 Then
-                ' Tag 128 marks file items created by RefreshFiles; folders carry FILE_ATTRIBUTE_DIRECTORY.
-                If ListView.SelectedItems.Item(0).Tag = 128 Then
+                ' Tag FILE_ATTRIBUTE_NORMAL marks file items created by RefreshFiles; folders carry FILE_ATTRIBUTE_DIRECTORY.
+                If ListView.SelectedItems.Item(0).Tag = FILE_ATTRIBUTE_NORMAL Then
                     GUIConfigureContextMenu(False, True, True, True, True, ListView.SelectedItems.Item(0).Text, True, True)
 
                     ContextMenuItemOpen.Image = ListView.SelectedItems.Item(0).ImageList.Images(ListView.SelectedItems.Item(0).ImageIndex)
@@ -1291,9 +1291,7 @@ Public Class FormDeviceExplorer
     ''' </summary>
     Private Sub TreeView_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim clickedTreeNode As TreeNode
-            clickedTreeNode = TreeView.GetNodeAt(e.X, e.Y)
-            TreeView.SelectedNode = clickedTreeNode
+            TreeView.SelectedNode = TreeView.GetNodeAt(e.X, e.Y)
         End If
     End Sub
 
@@ -1752,7 +1750,7 @@ Public Class FormDeviceExplorer
             currentFolder = folderObject.ToString
             returnCode = DI_SetCurrentVolumeDir(args.VolumeNum, currentFolder)
             If returnCode <> 0 Then
-                threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotSetTheVolumeDir") & "Error=" & CStr(returnCode) & ", Folder=" & currentFolder)
+                threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotSetTheVolumeDir") & "Error=" & returnCode & ", Folder=" & currentFolder)
             End If
             ' Cancel is checked between folders and between entries, so a single file copy is
             ' never interrupted.
@@ -1801,7 +1799,7 @@ Public Class FormDeviceExplorer
 
             ' Subfolders found by this listing are only created empty here. Their files are copied
             ' when their own entry in args.Folders is processed.
-            returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, True, 128, item, attributes)
+            returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, True, FILE_ATTRIBUTE_NORMAL, item, attributes)
             Do Until returnCode <> 0
                 If threadHelper.ThreadHelperCheckForCancel(sender, e) = True Then
                     Exit Sub
@@ -1836,7 +1834,7 @@ Public Class FormDeviceExplorer
                         threadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CopyError") & destFile)
                     End If
                 End If
-                returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, False, 128, item, attributes)
+                returnCode = DI_FindNextVolumeDirEntry(args.VolumeNum, False, FILE_ATTRIBUTE_NORMAL, item, attributes)
             Loop
             DI_ProgressFuncReset()
             totalPercent = totalPercent + incPercent

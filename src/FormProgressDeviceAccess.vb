@@ -38,8 +38,7 @@ Public Class FormProgressDeviceAccess
     ''' </summary>
     Public Property ProgressError() As ProgressErrorType
         Get
-            Dim tmp As ProgressErrorType = mProgressError
-            Return tmp
+            Return mProgressError
         End Get
         Set(ByVal value As ProgressErrorType)
             Me.mProgressError = value
