@@ -62,7 +62,7 @@ Partial Friend Class FormMain
 
     Private Function EOI_IsDeviceOrDiskImageSupported(ByVal diskNum As Long) As Boolean
         Dim retValue As Integer
-        Dim StartSector As Integer
+        Dim partitionIndex As Integer
         Dim diskinfo As DriveInformation = New DriveInformation
         Dim PartInfo As PartitionInformation = New PartitionInformation
         Dim VolInfo As VolumeInformation = New VolumeInformation
@@ -79,14 +79,14 @@ Partial Friend Class FormMain
             If retValue Then Throw New ApplicationException("CanNotGetDiskInfo")
 
             ' Check that all partitions inside the image or device are supported.
-            For StartSector = 0 To diskinfo.PartitionCnt - 1
-                retValue = DI_GetPartitionInfo(StartSector, PartInfo.PartitionType, PartInfo.PartitionSize, PartInfo.VolumeSize)
+            For partitionIndex = 0 To diskinfo.PartitionCnt - 1
+                retValue = DI_GetPartitionInfo(partitionIndex, PartInfo.PartitionType, PartInfo.PartitionSize, PartInfo.VolumeSize)
                 If retValue Then Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo"))
 
                 ' Check that the partition type is supported and that we find a format on this partition. If we load an
                 ' EO1 or EO2 file we can not be sure that the file contains a compatible format, so detect it here.
                 If Not EOI_IsPartitionTypeSupported(PartInfo.PartitionType) Then Return False
-                retValue = DI_GetVolumeInfo(StartSector, VolInfo.Format, VolInfo.VolumeName, VolInfo.DataSize, VolInfo.FreeSize)
+                retValue = DI_GetVolumeInfo(partitionIndex, VolInfo.Format, VolInfo.VolumeName, VolInfo.DataSize, VolInfo.FreeSize)
                 If retValue Then Return False
             Next
 
@@ -104,7 +104,7 @@ Partial Friend Class FormMain
 	
     Private Function EOI_IsDeviceOrDiskImageSupported(ByVal diskImageFileName As String) As Boolean
         Dim retValue As Integer
-        Dim StartSector As Integer
+        Dim partitionIndex As Integer
         Dim diskinfo As DriveInformation = New DriveInformation
         Dim PartInfo As PartitionInformation = New PartitionInformation
         Dim VolInfo As VolumeInformation = New VolumeInformation
@@ -124,16 +124,16 @@ Partial Friend Class FormMain
 
             ' Check that all partitions inside the image or device are supported.
             If diskinfo.PartitionCnt > 0 Then
-                ' StartSector runs from 0 to PartitionCnt - 1, so there is one partition-info call
+                ' partitionIndex runs from 0 to PartitionCnt - 1, so there is one partition-info call
                 ' and one volume-info call per partition.
-                For StartSector = 0 To diskinfo.PartitionCnt - 1
-                    retValue = DI_GetPartitionInfo(StartSector, PartInfo.PartitionType, PartInfo.PartitionSize, PartInfo.VolumeSize)
+                For partitionIndex = 0 To diskinfo.PartitionCnt - 1
+                    retValue = DI_GetPartitionInfo(partitionIndex, PartInfo.PartitionType, PartInfo.PartitionSize, PartInfo.VolumeSize)
                     If retValue Then Throw New ApplicationException(gLocalize.GetString("CanNotGetPartitionInfo"))
 
                     ' Check that the partition type is supported and that we find a format on this partition. If we load an
                     ' EO1 or EO2 file we can not be sure that the file contains a compatible format, so detect it here.
                     If Not EOI_IsPartitionTypeSupported(PartInfo.PartitionType) Then Return False
-                    retValue = DI_GetVolumeInfo(StartSector, VolInfo.Format, VolInfo.VolumeName, VolInfo.DataSize, VolInfo.FreeSize)
+                    retValue = DI_GetVolumeInfo(partitionIndex, VolInfo.Format, VolInfo.VolumeName, VolInfo.DataSize, VolInfo.FreeSize)
                     If retValue Then Return False
                 Next
 
@@ -161,7 +161,7 @@ Partial Friend Class FormMain
             ' triggers a warning; the user may still create the image. DefaultButton2 makes No the
             ' default answer.
             If Not EOI_IsDeviceOrDiskImageSupported(GlobalSelectedDriveNumber) Then
-                If MsgBox(gLocalize.GetString("DeviceNotSupported") & ControlChars.CrLf & ControlChars.CrLf & gLocalize.GetString("ImageWarning"), CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle), gLocalize.GetString("AppName")) = MsgBoxResult.No Then Exit Sub
+                If MsgBox(gLocalize.GetString("DeviceNotSupported") & ControlChars.CrLf & ControlChars.CrLf & gLocalize.GetString("ImageWarning"), MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, gLocalize.GetString("AppName")) = MsgBoxResult.No Then Exit Sub
             End If
 
             With CommonDialogSave
@@ -184,7 +184,7 @@ Partial Friend Class FormMain
                 .ShowDialog(Me)
             End With
         Catch te As Exception
-            MsgBox(te.Message, CType(MsgBoxStyle.Critical, MsgBoxStyle), My.Application.Info.Title)
+            MsgBox(te.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
         End Try
     End Sub
 
@@ -266,11 +266,9 @@ CreateImageInfo_Error:
     Private Sub TreeView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Select the nearest node to the mouse click.
-            Dim clickedNode As TreeNode
             ' GetNodeAt returns Nothing over empty space, which clears the selection. This keeps
             ' right-click actions from acting on an earlier node.
-            clickedNode = TreeView.GetNodeAt(e.X, e.Y)
-            TreeView.SelectedNode = clickedNode
+            TreeView.SelectedNode = TreeView.GetNodeAt(e.X, e.Y)
         End If
     End Sub
 
@@ -300,7 +298,7 @@ CreateImageInfo_Error:
         Else
             EnableDisableControls(False)
             ' -1 is the value RefreshConfiguredPartitionList treats as "nothing selected".
-            GlobalSelectedDriveNumber = -1
+            GlobalSelectedDriveNumber = NO_DRIVE_SELECTED
         End If
 
         Exit Sub
@@ -319,7 +317,7 @@ EventExitSub:
         ListViewPartitions.Items.Clear()
 
         ' If the user selected the image node, GlobalSelectedDriveNumber = -1.
-        If GlobalSelectedDriveNumber = -1 Then Exit Sub
+        If GlobalSelectedDriveNumber = NO_DRIVE_SELECTED Then Exit Sub
         Try
             For iCount = 0 To gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt - 1
                 ' The shown number is 1-based ("1."), while the item Name uses the 0-based index,

@@ -55,7 +55,7 @@ Partial Class FormMain
         Dim OSImageFileName As String = ""
         Dim progressOffset As Integer = baseProgressOffset
         Dim osImageFilePath As String
-        Dim bootloaderPbrFilePath, bootsectorFAT16FilePath, bootsectorFAT32FilePath, bootsectorFAT32ExtFilePath As String
+        Dim masterBootRecordFilePath, bootsectorFAT16FilePath, bootsectorFAT32FilePath, bootsectorFAT32ExtFilePath As String
         Dim returnCode As Integer
 
         Dim bw As BackgroundWorker = CType(sender, BackgroundWorker)
@@ -76,41 +76,39 @@ Partial Class FormMain
 
 
         'Reassigning the Partition Size
-        Dim sectorSize As Int16
-        ' The loop counter is the partition index, not a size. Every preset call for one partition
-        ' uses the same index into Partitions and Volumes.
-        For sectorSize = 0 To gDriveInformationTable(selectedDriveIndex).PartitionCnt - 1
-            DI_PresetPartitionSize(sectorSize, gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).PartitionSize)
+        Dim partitionIndex As Int16
+        For partitionIndex = 0 To gDriveInformationTable(selectedDriveIndex).PartitionCnt - 1
+            DI_PresetPartitionSize(partitionIndex, gDriveInformationTable(selectedDriveIndex).Partitions(partitionIndex).PartitionSize)
 
             ' CHS addressing reaches 1024 cylinders x 255 heads x 63 sectors x 512 bytes =
             ' 8422686720 bytes (about 8 GB). Disks up to and including that size get volume
             ' modes 0/1 (CHS). Larger disks get modes 2/3 (LBA). The hidden flag adds 1 in both
             ' cases.
             If gDriveInformationTable(selectedDriveIndex).DiskSize <= 8422686720L Then
-                If (gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).Hidden) Then
+                If (gDriveInformationTable(selectedDriveIndex).Partitions(partitionIndex).Hidden) Then
                     'CHS, HIDDEN
-                    DI_PresetVolumePartition(sectorSize, 1)
+                    DI_PresetVolumePartition(partitionIndex, 1)
                 Else
                     'CHS, NOT HIDDEN
-                    DI_PresetVolumePartition(sectorSize, 0)
+                    DI_PresetVolumePartition(partitionIndex, 0)
                 End If
             Else
-                If (gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).Hidden) Then
+                If (gDriveInformationTable(selectedDriveIndex).Partitions(partitionIndex).Hidden) Then
                     'LBA, Hidden
-                    DI_PresetVolumePartition(sectorSize, 3)
+                    DI_PresetVolumePartition(partitionIndex, 3)
                 Else
                     'LBA, NOT Hidden
-                    DI_PresetVolumePartition(sectorSize, 2)
+                    DI_PresetVolumePartition(partitionIndex, 2)
                 End If
             End If
 
 
-            If gDriveInformationTable(selectedDriveIndex).Partitions(sectorSize).CreateVolume Then
-                DI_PresetVolumeName(sectorSize,
-                              gDriveInformationTable(selectedDriveIndex).Volumes(sectorSize).VolumeName)
-                DI_PresetVolumeFatConf(sectorSize, True, False, False, 0, 0, 0)
+            If gDriveInformationTable(selectedDriveIndex).Partitions(partitionIndex).CreateVolume Then
+                DI_PresetVolumeName(partitionIndex,
+                              gDriveInformationTable(selectedDriveIndex).Volumes(partitionIndex).VolumeName)
+                DI_PresetVolumeFatConf(partitionIndex, True, False, False, 0, 0, 0)
             Else
-                DI_PresetVolumeUndefinedConf(sectorSize)
+                DI_PresetVolumeUndefinedConf(partitionIndex)
             End If
 
 
@@ -153,13 +151,13 @@ Partial Class FormMain
         Select Case GetBootsectorType(selectedAction.OS)
             Case eoiBootSectorType.FromFile
                 If GetMasterBootRecord(selectedAction.OS) <> "" Then
-                    bootloaderPbrFilePath = My.Application.Info.DirectoryPath + "\Bootsectors\" + GetMasterBootRecord(selectedAction.OS)
-                    If Not File.Exists(bootloaderPbrFilePath) Then
-                        objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotLoadMasterBootRecordFile") & "File:" & bootloaderPbrFilePath)
+                    masterBootRecordFilePath = My.Application.Info.DirectoryPath + "\Bootsectors\" + GetMasterBootRecord(selectedAction.OS)
+                    If Not File.Exists(masterBootRecordFilePath) Then
+                        objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotLoadMasterBootRecordFile") & "File:" & masterBootRecordFilePath)
                     End If
 
                     ' DI_AdjustLoaderCode returns True on failure.
-                    If DI_AdjustLoaderCode(0, bootloaderPbrFilePath, "", "") Then
+                    If DI_AdjustLoaderCode(0, masterBootRecordFilePath, "", "") Then
                         objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotAddBootloader"))
                     End If
                 End If
@@ -250,9 +248,9 @@ Partial Class FormMain
             Select Case returnCode
                 Case 0
                     'O.K.
-                Case 7
+                Case eoiReturnCode.NotEnoughSpaceOnDiskImage
                     objThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("NotEnoughStorageSpace"))
-                Case 6
+                Case eoiReturnCode.CanNotWriteToOSFolderOnLocalDevice
                     objThreadHelper.ThreadHelperThrowSaveException(sender,
                          gLocalize.GetString("CanNotWriteToOSFolderAndPatchTheMSDOSFiles1") & _
                          " " & _
@@ -543,10 +541,8 @@ Partial Class FormMain
             End If
 
 
-            Dim diSelDriveNumber As Integer = -1
-
             'Get DiskImage Information about  Drive
-            DIReturnCode = DI_GetDiskInfo(diSelDriveNumber,
+            DIReturnCode = DI_GetDiskInfo(-1,
                         Drive.MediaType,
                         Drive.LogicalDrives,
                         Drive.DiskSize,
