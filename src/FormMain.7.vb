@@ -208,10 +208,10 @@ Partial Friend Class FormMain
     Private Sub BackgroundWorkerRefreshDriveList_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) _
                 Handles BackgroundWorkerRefreshDriveList.DoWork
 
-        Dim bytesRead As Long
+        Dim totalPartitionSize As Long
         Dim j As Integer
         Dim i As Integer
-        Dim NumUnpartitionedBytes As Long
+        Dim excessBytes As Long
         Dim index As Short
         Dim TempDiskInfo As ModuleGlobalConstants.DriveInformation = Nothing
         Dim PartitionInfo As ModuleGlobalConstants.PartitionInformation
@@ -228,7 +228,7 @@ Partial Friend Class FormMain
         DI_ProgressFuncReset()
 
         'Read information from all 32 CF/SD cards
-        For i = 0 To 31
+        For i = 0 To MAXIMUM_SUPPORTED_PHYSICAL_DISKS
 
             ' On cancel the loop stops before this slot is reset; the completion handler then
             ' clears the whole table.
@@ -242,7 +242,7 @@ Partial Friend Class FormMain
 
             ' Slot i of 0..31 maps to 0..100 percent, e.g. i = 15 gives CInt(48.39) = 48. The user
             ' state is the slot number.
-            Worker.ReportProgress(CInt(i / 31 * 100), i) 'Report progress and user state
+            Worker.ReportProgress(CInt(i / MAXIMUM_SUPPORTED_PHYSICAL_DISKS * 100), i) 'Report progress and user state
             ' Each slot is reset before probing, so a slot without a disk ends with an empty
             ' strProductID. The counting and tree-building code treat that as "no drive".
             gDriveInformationTable(i).Initialize()
@@ -285,15 +285,15 @@ Partial Friend Class FormMain
 
                     ' These type codes are flagged hidden; every other type is shown as visible.
                     Select Case PartitionInfo.PartitionType
-                        Case 28
+                        Case PARTITION_FAT_32_XINT13_HIDDEN
                             PartitionInfo.Hidden = True
-                        Case 27
+                        Case PARTITION_FAT_32_HIDDEN
                             PartitionInfo.Hidden = True
-                        Case 20
+                        Case PARTITION_FAT_16_HIDDEN_SMALLER32
                             PartitionInfo.Hidden = True
-                        Case 22
+                        Case PARTITION_FAT_16_HIDDEN_BIGGER32
                             PartitionInfo.Hidden = True
-                        Case 17
+                        Case PARTITION_FAT_12_HIDDEN
                             PartitionInfo.Hidden = True
                         Case 30
                             PartitionInfo.Hidden = True
@@ -322,24 +322,24 @@ Partial Friend Class FormMain
                 'Close if open
                 DI_CloseDiskImage()
 
-                NumUnpartitionedBytes = 0
-                bytesRead = 0
+                excessBytes = 0
+                totalPartitionSize = 0
 
-                ' After this loop bytesRead holds the total size of all partitions. With
-                ' PartitionCnt = 0 the loop is skipped and bytesRead stays 0, so the trimming
+                ' After this loop totalPartitionSize holds the total size of all partitions. With
+                ' PartitionCnt = 0 the loop is skipped and totalPartitionSize stays 0, so the trimming
                 ' below never indexes partition -1.
                 For index = 0 To gDriveInformationTable(i).PartitionCnt - 1
-                    bytesRead = bytesRead + gDriveInformationTable(i).Partitions(index).PartitionSize
+                    totalPartitionSize = totalPartitionSize + gDriveInformationTable(i).Partitions(index).PartitionSize
                 Next index
 
                 ' If that total is larger than the disk, the excess plus 10.48576 is taken off the
                 ' last partition. For example, disk 1000 and partitions 400 and 800 give an excess
                 ' of 200, and 800 - 200 - 10.48576 = 589.51424, which CLng rounds to 590.
-                If bytesRead > gDriveInformationTable(i).DiskSize Then
-                    NumUnpartitionedBytes = bytesRead - gDriveInformationTable(i).DiskSize
+                If totalPartitionSize > gDriveInformationTable(i).DiskSize Then
+                    excessBytes = totalPartitionSize - gDriveInformationTable(i).DiskSize
                     gDriveInformationTable(i).Partitions(gDriveInformationTable(i).PartitionCnt - 1).PartitionSize = _
                      CLng(gDriveInformationTable(i).Partitions(gDriveInformationTable(i).PartitionCnt - 1).PartitionSize - _
-                     NumUnpartitionedBytes - 10.48576D)
+                     excessBytes - 10.48576D)
 
                 End If
 
@@ -348,7 +348,7 @@ Partial Friend Class FormMain
         Next i
 
         ' Final report: 100 percent, with the last slot number as user state.
-        Worker.ReportProgress(100, CShort(31)) 'Report 100% progress and the last drive number as user state
+        Worker.ReportProgress(100, MAXIMUM_SUPPORTED_PHYSICAL_DISKS) 'Report 100% progress and the last drive number as user state
 
     End Sub
 
@@ -379,7 +379,7 @@ Partial Friend Class FormMain
 
         ' Counts every slot with a product ID, including fixed drives that are not shown in the
         ' tree.
-        For i As Integer = 0 To 31
+        For i As Integer = 0 To MAXIMUM_SUPPORTED_PHYSICAL_DISKS
             If gDriveInformationTable(i).strProductID <> "" Then
                 Count = Count + 1
             End If
@@ -399,7 +399,7 @@ Partial Friend Class FormMain
         Me.TreeView.Nodes.Clear()
 
         ' -1 means no drive is selected; the toolbar handlers check for it before acting.
-        GlobalSelectedDriveNumber = -1
+        GlobalSelectedDriveNumber = NO_DRIVE_SELECTED
 
         Try
 
@@ -415,12 +415,11 @@ Partial Friend Class FormMain
                 ' The "DESKTOP" key is used by Nodes.Find below to add drives under this root.
                 Me.TreeView.Nodes.Add("DESKTOP", gLocalize.GetString("Workspace"), "Computer", "Computer")
 
-                For i As Integer = 0 To 31
-                    Dim Index As Integer = i
+                For i As Integer = 0 To MAXIMUM_SUPPORTED_PHYSICAL_DISKS
                     cNode = New TreeNode
 
                     'get all drives and display them
-                    If gDriveInformationTable(Index).strProductID <> "" Then
+                    If gDriveInformationTable(i).strProductID <> "" Then
 
                         cNode.Text = CreateNodeText(i)
 
@@ -443,11 +442,11 @@ Partial Friend Class FormMain
                         cNode.Name = "DRIVE:" & i
 
                         'Check if we should show that drive
-                        If ((gDriveInformationTable(Index).MediaType = DRIVE_FIXED)) And (Not ShowThisFixedDrive(My.Settings.ShowFixedDrives, i)) Then
+                        If ((gDriveInformationTable(i).MediaType = DRIVE_FIXED)) And (Not ShowThisFixedDrive(My.Settings.ShowFixedDrives, i)) Then
                             'Do not show this drive
                         Else
                             'Add the node
-                            Me.TreeView.Nodes.Find("DESKTOP", True)(CInt(0)).Nodes.Add(cNode)
+                            Me.TreeView.Nodes.Find("DESKTOP", True)(0).Nodes.Add(cNode)
                         End If
                     End If
 
@@ -464,7 +463,7 @@ Partial Friend Class FormMain
             End If
 
         Catch ex As Exception
-            GlobalSelectedDriveNumber = -1
+            GlobalSelectedDriveNumber = NO_DRIVE_SELECTED
             FormProgressRefreshDriveList.Enabled = True
             FormProgressRefreshDriveList.Close()
             Me.EnableDisableControls(False)
@@ -520,7 +519,7 @@ Partial Friend Class FormMain
     Private Sub ButtonAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
 
         ' At most 10 partitions per drive.
-        If gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt < 10 Then
+        If gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt < MAXIMUM_PARTITIONS Then
             'Calculate the maximum available free space on the disk
             Dim FreeUnpartitionedSpace As Long = FreeUnpartionedDiskSpace(-1)
 
@@ -556,7 +555,7 @@ Partial Friend Class FormMain
                 gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(NewPartitionNr - 1).VolumeName = "VOLUME" & NewPartitionNr
                 gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(NewPartitionNr - 1).FormatVolume = True
 
-                gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(NewPartitionNr - 1).Format = 1
+                gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(NewPartitionNr - 1).Format = eoiFatTableFormat.Fat
 
                 'Update all partitions
                 RefreshConfiguredPartitionList()
@@ -618,7 +617,7 @@ Partial Friend Class FormMain
     Private Sub cmdSettingsReg_ContextClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub _SSTab_TabPage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPagePartitionsAndData.Click
+    Private Sub TabPagePartitionsAndData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPagePartitionsAndData.Click
 
     End Sub
 
@@ -634,7 +633,7 @@ Partial Friend Class FormMain
 
     Private Sub ToolStripButtonExplorer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonExplorer.Click
         'Check if we have any selected drive at all
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             'Open explorer showing the data of the disk
             FormDeviceExplorer.OriginalDiskImageFileName = ""
             FormDeviceExplorer.ExtractedDiskImageFileName = ""
@@ -650,7 +649,7 @@ Partial Friend Class FormMain
     End Sub
 
     Private Sub OpenDriveProperties()
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             FormDriveProperties.ShowDialog(Me)
         End If
     End Sub
@@ -660,7 +659,7 @@ Partial Friend Class FormMain
 
     Private Sub ToolStripButtonInstall_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonInstall.Click
         'Check if we have any selected drive at all
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             EOI_InstallOperatingSystem()
         Else
             MsgBox(gLocalize.GetString("NoDriveSelected"), vbInformation, gLocalize.GetString("AppName"))
@@ -669,7 +668,7 @@ Partial Friend Class FormMain
 
     Private Sub ToolStripButtonGetImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonGetImage.Click
         'Check if we have any selected drive at all
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             EOI_CreateImage()
         Else
             MsgBox(gLocalize.GetString("NoDriveSelected"), vbInformation, gLocalize.GetString("AppName"))
@@ -678,14 +677,14 @@ Partial Friend Class FormMain
 
     Private Sub ToolStripButtonRestoreImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonRestoreImage.Click
         'Check if we have any selected drive at all
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             EOI_RestoreImage()
         Else
             MsgBox(gLocalize.GetString("NoDriveSelected"), vbInformation, gLocalize.GetString("AppName"))
         End If
     End Sub
 
-    Private Sub cmbOSType_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub ComboBoxActions_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
             Handles ComboBoxActions.SelectedIndexChanged
 
         ActivateAction()
