@@ -103,44 +103,44 @@ FreeUnpartionedDiskSpace_err:
 	''' </summary>
 	Private Function CreateStartDat(ByRef strStartDatPath As String) As Integer
 		On Error GoTo CreateStartDat_err
-		Dim iStartDatFilePath As Integer
+		Dim iStartDatFileNumber As Integer
 
 
-		iStartDatFilePath = FreeFile()
-		FileOpen(iStartDatFilePath, strStartDatPath, OpenMode.Output)
-		PrintLine(iStartDatFilePath, ";")
-		PrintLine(iStartDatFilePath, "; Fabrikam Windows CE configuration file created by Fabrikam Embedded OS Installer")
-		PrintLine(iStartDatFilePath, "; Date:" & Now)
-		PrintLine(iStartDatFilePath, ";")
-		PrintLine(iStartDatFilePath, "")
-		PrintLine(iStartDatFilePath, ";")
-		PrintLine(iStartDatFilePath, "; BIN Filename")
-		PrintLine(iStartDatFilePath, ";")
-		PrintLine(iStartDatFilePath, "BINFILE=NK.bin")
-		PrintLine(iStartDatFilePath, "")
+		iStartDatFileNumber = FreeFile()
+		FileOpen(iStartDatFileNumber, strStartDatPath, OpenMode.Output)
+		PrintLine(iStartDatFileNumber, ";")
+		PrintLine(iStartDatFileNumber, "; Fabrikam Windows CE configuration file created by Fabrikam Embedded OS Installer")
+		PrintLine(iStartDatFileNumber, "; Date:" & Now)
+		PrintLine(iStartDatFileNumber, ";")
+		PrintLine(iStartDatFileNumber, "")
+		PrintLine(iStartDatFileNumber, ";")
+		PrintLine(iStartDatFileNumber, "; BIN Filename")
+		PrintLine(iStartDatFileNumber, ";")
+		PrintLine(iStartDatFileNumber, "BINFILE=NK.bin")
+		PrintLine(iStartDatFileNumber, "")
 		' When touch calibration is off, only the bare TOUCHCAL=0 line is written, without the
 		' comment header.
 		If gUserDefinedOSConfig.WinCE.STARTDAT.TOUCHCAL Then
-			PrintLine(iStartDatFilePath, ";")
-			PrintLine(iStartDatFilePath, "; Touch calibration")
-			PrintLine(iStartDatFilePath, ";")
-			PrintLine(iStartDatFilePath, "TOUCHCAL=1")
+			PrintLine(iStartDatFileNumber, ";")
+			PrintLine(iStartDatFileNumber, "; Touch calibration")
+			PrintLine(iStartDatFileNumber, ";")
+			PrintLine(iStartDatFileNumber, "TOUCHCAL=1")
 		Else
-			PrintLine(iStartDatFilePath, "TOUCHCAL=0")
+			PrintLine(iStartDatFileNumber, "TOUCHCAL=0")
 		End If
-		PrintLine(iStartDatFilePath, "")
-		PrintLine(iStartDatFilePath, ";")
-		PrintLine(iStartDatFilePath, "; Shell")
-		PrintLine(iStartDatFilePath, ";")
+		PrintLine(iStartDatFileNumber, "")
+		PrintLine(iStartDatFileNumber, ";")
+		PrintLine(iStartDatFileNumber, "; Shell")
+		PrintLine(iStartDatFileNumber, ";")
 		' The application path is wrapped in double quotes so paths with spaces survive.
-		PrintLine(iStartDatFilePath, "RUN=""" & gUserDefinedOSConfig.WinCE.STARTDAT.AutoStartApplication & """")
-		FileClose(iStartDatFilePath)
+		PrintLine(iStartDatFileNumber, "RUN=""" & gUserDefinedOSConfig.WinCE.STARTDAT.AutoStartApplication & """")
+		FileClose(iStartDatFileNumber)
 
 		CreateStartDat = 0
 		Exit Function
 CreateStartDat_err:
 		Err.Clear()
-		FileClose(iStartDatFilePath)
+		FileClose(iStartDatFileNumber)
 		CreateStartDat = 1
 	End Function
 
@@ -225,7 +225,7 @@ CreateStartDat_err:
 		Dim i As Integer
 		Dim action As eoiAction
 		Dim OSDefinition As eoiOSConfig
-		Dim FreeHDDPercent, NESegmentSize As Long
+		Dim reservedBytes, otherPartitionSize As Long
 		Dim ii As Integer
 
 		Try
@@ -233,7 +233,7 @@ CreateStartDat_err:
 			If ComboBoxActions.Text = "" Then Throw New ApplicationException(gLocalize.GetString("NoOSDefined"))
 			action = GetSelectedAction()
 
-			If GlobalSelectedDriveNumber = -1 Then Throw New ApplicationException(gLocalize.GetString("NoDriveSelected"))
+			If GlobalSelectedDriveNumber = NO_DRIVE_SELECTED Then Throw New ApplicationException(gLocalize.GetString("NoDriveSelected"))
 
 			If action.InstallOS And (ComboBoxOperatingSystemFiles.Text = "") Then Throw New IO.DirectoryNotFoundException(gLocalize.GetString("MissingOSFiles"))
 
@@ -255,9 +255,9 @@ CreateStartDat_err:
 					If OSDefinition.RemainingFreeSpaceOnDisk > 0 Then
 						' Reserved space is a percentage of the disk. Example: DiskSize 1,000,000
 						' with 10 reserves 100,000, so partition 0 gets 900,000.
-						FreeHDDPercent = CLng((gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize / 100) * OSDefinition.RemainingFreeSpaceOnDisk)
-						If FreeHDDPercent > .DiskSize Then Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
-						.Partitions(0).PartitionSize = .DiskSize - FreeHDDPercent
+						reservedBytes = CLng((gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize / 100) * OSDefinition.RemainingFreeSpaceOnDisk)
+						If reservedBytes > .DiskSize Then Throw New ApplicationException(gLocalize.GetString("DeviceToSmallForSelectedOS"))
+						.Partitions(0).PartitionSize = .DiskSize - reservedBytes
 					Else
 						' With no reservation the single partition fills the whole disk.
 						.Partitions(0).PartitionSize = .DiskSize
@@ -278,9 +278,9 @@ CreateStartDat_err:
 					' Space left after the first partition is split evenly. Example: disk 1000,
 					' first partition 400, three partitions gives 300 each. The integer division drops
 					' the remainder, so the partitions never add up to more than the disk.
-					NESegmentSize = CLng((.DiskSize - .Partitions(0).PartitionSize) \ (.PartitionCnt - 1))
+					otherPartitionSize = (.DiskSize - .Partitions(0).PartitionSize) \ (.PartitionCnt - 1)
 					For ii = 1 To .PartitionCnt - 1
-						.Partitions(ii).PartitionSize = NESegmentSize
+						.Partitions(ii).PartitionSize = otherPartitionSize
 					Next
 				End If
 
@@ -309,10 +309,10 @@ CreateStartDat_err:
 	Public Function GetSizeOfOperatingSystem() As Long
 		Dim i As Integer
 		Dim OSFilePath As String
-		Dim strTempZIPFile As String = ""
+		Dim strTempZIPFolder As String = ""
 		Dim NKBINCompressed As Boolean = False
-		Dim NKBINSize As Long = 0
-		Dim NKBINPath As String = ""
+		Dim OSSize As Long = 0
+		Dim OSFileFullPath As String = ""
 		Dim OSDefinition As eoiOSConfig
 
 		Try
@@ -342,9 +342,9 @@ CreateStartDat_err:
 			' An existing file is treated as a zip archive and extracted into a random temp
 			' folder.
 			If File.Exists(OSFilePath) Then 'EmbeddedOS Zip File
-				strTempZIPFile = System.IO.Path.GetTempPath & System.IO.Path.GetRandomFileName
-				If Not Directory.Exists(strTempZIPFile) Then Directory.CreateDirectory(strTempZIPFile)
-				ExtractZIPFile(OSFilePath, strTempZIPFile, False)
+				strTempZIPFolder = System.IO.Path.GetTempPath & System.IO.Path.GetRandomFileName
+				If Not Directory.Exists(strTempZIPFolder) Then Directory.CreateDirectory(strTempZIPFolder)
+				ExtractZIPFile(OSFilePath, strTempZIPFolder, False)
 
 				If mRelPathOSFiles <> Nothing Then
 					Dim strTempZIPPath = System.IO.Path.GetTempPath & System.IO.Path.GetRandomFileName
@@ -355,26 +355,26 @@ CreateStartDat_err:
 					' Mid drops the last character of mRelPathOSFiles, so the value is expected to
 					' end with a separator. The subfolder is moved out and the first extraction
 					' folder is removed.
-					Dim OldPath = strTempZIPFile & "\" + Mid(mRelPathOSFiles, 1, Len(mRelPathOSFiles) - 1) & "\"
+					Dim OldPath = strTempZIPFolder & "\" + Mid(mRelPathOSFiles, 1, Len(mRelPathOSFiles) - 1) & "\"
 					strTempZIPPath += "\"
 					fafh.MoveFolder(OldPath, strTempZIPPath)
-					fafh.KillFolder(strTempZIPFile, True)
+					fafh.KillFolder(strTempZIPFolder, True)
 
 					OSFilePath = strTempZIPPath
-					strTempZIPFile = strTempZIPPath
+					strTempZIPFolder = strTempZIPPath
 				Else
-					OSFilePath = strTempZIPFile
+					OSFilePath = strTempZIPFolder
 				End If
 
 			End If
 
 			For i = LBound(OSDefinition.OSFiles) To UBound(OSDefinition.OSFiles)
 				If OSDefinition.OSFiles(i) <> "" Then
-					NKBINPath = OSFilePath & "\" & UCase(OSDefinition.OSFiles(i))
+					OSFileFullPath = OSFilePath & "\" & UCase(OSDefinition.OSFiles(i))
 					Select Case UCase(OSDefinition.OSFiles(i))
 						Case "NK.BIN"
 							If NKBINCompressed = False Then
-								NKBINSize = NKBINSize + FileLen(NKBINPath)
+								OSSize = OSSize + FileLen(OSFileFullPath)
 							Else
 								' Compressed size is measured by compressing NK.BIN into a temp
 								' file, reading its length, then deleting it.
@@ -383,25 +383,25 @@ CreateStartDat_err:
 								If File.Exists(tmpNK) Then
 									File.Delete(tmpNK)
 								End If
-								CompressFile(NKBINPath, tmpNK)
-								NKBINSize = NKBINSize + FileLen(tmpNK)
+								CompressFile(OSFileFullPath, tmpNK)
+								OSSize = OSSize + FileLen(tmpNK)
 								If File.Exists(tmpNK) Then
 									File.Delete(tmpNK)
 								End If
 							End If
 						Case Else
-							NKBINSize = NKBINSize + FileLen(NKBINPath)
+							OSSize = OSSize + FileLen(OSFileFullPath)
 					End Select
 				End If
 			Next i
-			Return NKBINSize
+			Return OSSize
 		Catch ex As Exception
 			' Only the message is kept; the original exception type is not passed on.
 			Throw New ApplicationException(ex.Message)
 		Finally
 			' The extraction folder is removed on both success and failure.
-			If Directory.Exists(strTempZIPFile) Then
-				Directory.Delete(strTempZIPFile, True)
+			If Directory.Exists(strTempZIPFolder) Then
+				Directory.Delete(strTempZIPFolder, True)
 			End If
 		End Try
 	End Function
@@ -416,20 +416,20 @@ CreateStartDat_err:
 			If CheckBoxIdentificationFile.CheckState = CheckState.Checked Then
 				' Example: OS 20,000,000 plus 1024 for the ID file, 1024 for START.DAT and
 				' 1,572,864 for file system overhead gives 21,574,912.
-				Gesamtgroesse = Gesamtgroesse + 1024
+				Gesamtgroesse = Gesamtgroesse + SIZE_OF_IMAGEID
 			End If
 
 			' Outside advanced mode, 1024 bytes are always reserved for the generated START.DAT.
 			' In advanced mode with neither option selected, nothing is added.
 			If ToolStripButtonAdvancedOSConfig.Checked Then 'Advanced
 				If RadioButtonCreateSTARTDATAutomatically.Checked Then
-					Gesamtgroesse = Gesamtgroesse + 1024
+					Gesamtgroesse = Gesamtgroesse + SIZE_OF_DEFAULTSTARTDAT
 				ElseIf RadioButtonUseAUserDefinedSTARTDAT.Checked Then
 					If File.Exists(TextBoxStartDatPath.Text) = False Then Throw New ApplicationException(gLocalize.GetString("STARTDatNotFound"))
 					Gesamtgroesse = Gesamtgroesse + FileLen(TextBoxStartDatPath.Text)
 				End If
 			Else
-				Gesamtgroesse = Gesamtgroesse + 1024
+				Gesamtgroesse = Gesamtgroesse + SIZE_OF_DEFAULTSTARTDAT
 			End If
 
 			If ToolStripButtonAdvancedOSConfig.Checked AndAlso CheckBoxSETTINGSREG.Checked Then
