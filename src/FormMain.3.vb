@@ -45,7 +45,7 @@ Partial Friend Class FormMain
             ProgressDialogParam.fixedAction = Nothing
             ProgressDialogParam.useFixedAction = False
 
-            FormProgressDeviceAccess.ThreadArgument = CType(ProgressDialogParam, Object)
+            FormProgressDeviceAccess.ThreadArgument = ProgressDialogParam
             FormProgressDeviceAccess.Caption = selectedAction.Name
             FormProgressDeviceAccess.BackgroundWorker = Me.BackgroundWorkerInstallOS
             FormProgressDeviceAccess.Titel = gLocalize.GetString("InstallOSTitle")
@@ -136,7 +136,7 @@ Error_Handler:
     Public Function EOI_IsPartitionTypeSupported(partitionType As Integer) As Boolean
         Try
             ' Any partition type code not in this list returns False.
-            If partitionType = 1 Or partitionType = 4 Or partitionType = 22 Or partitionType = 20 Or partitionType = 11 Or partitionType = 27 Or partitionType = 12 Or partitionType = 28 Or partitionType = 126 Or partitionType = 6 Or partitionType = 17 Or partitionType = 14 Or partitionType = 30 Then
+            If partitionType = PARTITION_FAT_12 Or partitionType = PARTITION_FAT_16 Or partitionType = PARTITION_FAT_16_HIDDEN_BIGGER32 Or partitionType = PARTITION_FAT_16_HIDDEN_SMALLER32 Or partitionType = PARTITION_FAT32 Or partitionType = PARTITION_FAT_32_HIDDEN Or partitionType = PARTITION_FAT32_XINT13 Or partitionType = PARTITION_FAT_32_XINT13_HIDDEN Or partitionType = PARTITION_BR_ANYFAT Or partitionType = PARTITION_FAT16_HUGE Or partitionType = PARTITION_FAT_12_HIDDEN Or partitionType = PARTITION_FAT16_WIN95_LBA Or partitionType = 30 Then
                 Return True
             Else
                 Return False
@@ -226,13 +226,13 @@ Error_Handler:
         Try
             Dim i As Short
             Dim j As Short = 0
-            Dim RetFileString As String = ""
+            Dim osFileName As String = ""
             Dim action As eoiAction
             Dim OSInfos As eoiOSConfig
 
             i = 0
             j = 0
-            RetFileString = ""
+            osFileName = ""
 
             action = GetSelectedAction()
             OSInfos = GetOperatingSystemDefinition(action)
@@ -266,10 +266,10 @@ Error_Handler:
                     Do Until False
                         ' Case-insensitive substring match; for entry "sub/A.BIN" and file
                         ' "a.bin" InStr gives 5 and the prefix is "sub/".
-                        Dim file As Long = InStr(UCase(FILEHEADER.Name), UCase(OSInfos.OSFiles(j)), CompareMethod.Text)
+                        Dim matchPos As Long = InStr(UCase(FILEHEADER.Name), UCase(OSInfos.OSFiles(j)), CompareMethod.Text)
 
-                        If file > 0 Then
-                            Dim PathOSFiles As String = Mid(FILEHEADER.Name, 1, file - 1)
+                        If matchPos > 0 Then
+                            Dim PathOSFiles As String = Mid(FILEHEADER.Name, 1, matchPos - 1)
 
                             ' Get path to OS files
                             If mRelPathOSFiles Is Nothing Then
@@ -305,12 +305,12 @@ Error_Handler:
             Else
                 ' Folder with memory images
                 For j = LBound(OSInfos.OSFiles) To OSInfos.nOSFiles - 1
-                    RetFileString = OSInfos.OSFiles(j)
+                    osFileName = OSInfos.OSFiles(j)
 
                     ' Hidden and System attributes are passed so such files still count as
                     ' present; Dir returns "" when nothing matches.
-                    If Not Dir(FileOrFolder & "\" & RetFileString, FileAttribute.Hidden + FileAttribute.System) <> "" Then
-                        If ShowMessageBox Then MsgBox(gLocalize.GetString("MissingFileInFolder") & " " & RetFileString & ".", MsgBoxStyle.Information, gLocalize.GetString("AppName"))
+                    If Not Dir(FileOrFolder & "\" & osFileName, FileAttribute.Hidden + FileAttribute.System) <> "" Then
+                        If ShowMessageBox Then MsgBox(gLocalize.GetString("MissingFileInFolder") & " " & osFileName & ".", MsgBoxStyle.Information, gLocalize.GetString("AppName"))
                         Return False
                     End If
                 Next
@@ -500,7 +500,7 @@ Error_Handler:
             'Load Help Provider
             Me.HelpProvider.HelpNamespace = My.Application.Info.DirectoryPath & "\CalneBex.chm"
 
-            GlobalSelectedDriveNumber = -1 'Initialize with invalid value
+            GlobalSelectedDriveNumber = NO_DRIVE_SELECTED 'Initialize with invalid value
 
             'Ensure right Tab Shown
             TabControl.SelectedIndex = 0

@@ -27,17 +27,16 @@ Partial Friend Class FormMain
                            ByRef SerialNumber As String) As Integer
         Dim strDeviceInfoString As String
         Dim lngReturnValue As Integer
-        Dim busType_Renamed As Integer
+        Dim busTypeCode As Integer
         Dim deviceNumber As Integer
         Dim seperatorPosition As Integer
-        Dim strDeviceInfoString_used As String
 
 
         On Error GoTo err_GetDeviceInfo
 
 
         strDeviceInfoString = ""
-        lngReturnValue = DI_GetDiskDeviceInfo(busType_Renamed, deviceNumber, strDeviceInfoString)
+        lngReturnValue = DI_GetDiskDeviceInfo(busTypeCode, deviceNumber, strDeviceInfoString)
 
         ' Any non-zero result from DI_GetDiskDeviceInfo is reported as 1, with none of the outputs
         ' assigned.
@@ -45,7 +44,7 @@ Partial Friend Class FormMain
             GoTo err_GetDeviceInfo
         End If
 
-        Select Case busType_Renamed
+        Select Case busTypeCode
             Case 0 : BusType = "Unknown"
             Case 1 : BusType = "SCSI"
             Case 2 : BusType = "ATAPI"
@@ -62,26 +61,24 @@ Partial Friend Class FormMain
 
         End Select
 
-        strDeviceInfoString_used = strDeviceInfoString
-
-        seperatorPosition = InStr(1, strDeviceInfoString_used, vbLf, CompareMethod.Text)
+        seperatorPosition = InStr(1, strDeviceInfoString, vbLf, CompareMethod.Text)
         ' InStr returns 0 when no line feed is left, and Left with a length of -1 throws, which
         ' sends control to err_GetDeviceInfo. The info string therefore needs four fields that
         ' each end in a line feed, the serial number included. Outputs already assigned keep their
         ' values on that path.
-        VendorID = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString_used, seperatorPosition - 1))
-        strDeviceInfoString_used = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString_used, Len(strDeviceInfoString_used) - seperatorPosition))
+        VendorID = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString, seperatorPosition - 1))
+        strDeviceInfoString = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString, Len(strDeviceInfoString) - seperatorPosition))
 
-        seperatorPosition = InStr(1, strDeviceInfoString_used, vbLf, CompareMethod.Text)
-        ProductID = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString_used, seperatorPosition - 1))
-        strDeviceInfoString_used = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString_used, Len(strDeviceInfoString_used) - seperatorPosition))
+        seperatorPosition = InStr(1, strDeviceInfoString, vbLf, CompareMethod.Text)
+        ProductID = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString, seperatorPosition - 1))
+        strDeviceInfoString = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString, Len(strDeviceInfoString) - seperatorPosition))
 
-        seperatorPosition = InStr(1, strDeviceInfoString_used, vbLf, CompareMethod.Text)
-        ProductRevision = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString_used, seperatorPosition - 1))
-        strDeviceInfoString_used = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString_used, Len(strDeviceInfoString_used) - seperatorPosition))
+        seperatorPosition = InStr(1, strDeviceInfoString, vbLf, CompareMethod.Text)
+        ProductRevision = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString, seperatorPosition - 1))
+        strDeviceInfoString = Trim(Microsoft.VisualBasic.Right(strDeviceInfoString, Len(strDeviceInfoString) - seperatorPosition))
 
-        seperatorPosition = InStr(1, strDeviceInfoString_used, vbLf, CompareMethod.Text)
-        SerialNumber = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString_used, seperatorPosition - 1))
+        seperatorPosition = InStr(1, strDeviceInfoString, vbLf, CompareMethod.Text)
+        SerialNumber = Trim(Microsoft.VisualBasic.Left(strDeviceInfoString, seperatorPosition - 1))
         ' Exiting here, before the handler, leaves the default 0 as the success code.
         Exit Function
 

@@ -15,7 +15,7 @@ Partial Class FormMain
             tSelAction = GetSelectedAction()
 
             ' -1 means no drive is selected, and the tabs stay disabled even when bEnable is True.
-            If bEnable = True And Not GlobalSelectedDriveNumber = -1 Then
+            If bEnable = True And Not GlobalSelectedDriveNumber = NO_DRIVE_SELECTED Then
                 TabControl.Enabled = True
             Else
                 TabControl.Enabled = False
@@ -226,7 +226,7 @@ Partial Class FormMain
             VolumeType = gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(tDevCnt).PartitionType
             ' Any partition whose type ID is outside this set stops validation, and the ID is
             ' shown in decimal.
-            If VolumeType <> 1 And VolumeType <> 4 And VolumeType <> 20 And VolumeType <> 22 And VolumeType <> 11 And VolumeType <> 27 And VolumeType <> 12 And VolumeType <> 28 And VolumeType <> 14 And VolumeType <> 30 And VolumeType <> 126 And VolumeType <> 6 Then
+            If VolumeType <> PARTITION_FAT_12 And VolumeType <> PARTITION_FAT_16 And VolumeType <> PARTITION_FAT_16_HIDDEN_SMALLER32 And VolumeType <> PARTITION_FAT_16_HIDDEN_BIGGER32 And VolumeType <> PARTITION_FAT32 And VolumeType <> PARTITION_FAT_32_HIDDEN And VolumeType <> PARTITION_FAT32_XINT13 And VolumeType <> PARTITION_FAT_32_XINT13_HIDDEN And VolumeType <> PARTITION_FAT16_WIN95_LBA And VolumeType <> 30 And VolumeType <> PARTITION_BR_ANYFAT And VolumeType <> PARTITION_FAT16_HUGE Then
                 Throw New ApplicationException(gLocalize.GetString("UnknownVolume") & " (ID=" & VolumeType & ").")
             End If
         Next
@@ -354,7 +354,7 @@ Partial Class FormMain
             'Prepare the correct tempFolder and use this for OS installation
             If mRelPathOSFiles <> Nothing Then
                 Dim target As String
-                Dim dst As FileAndFolderHelper
+                Dim fafh As FileAndFolderHelper
 
                 'mRelPathOSFiles -> containce relative path to OS files (only 1 folderlevel from root of ZIP archive
                 ' If can occour if ZIP contain OS files in sub-folder not in ZIP root folder
@@ -362,14 +362,14 @@ Partial Class FormMain
 
                 If System.IO.Directory.Exists(target) = False Then System.IO.Directory.CreateDirectory(target)
 
-                dst = New FileAndFolderHelper
+                fafh = New FileAndFolderHelper
                 ' mRelPathOSFiles ends with a separator, which Mid drops. For example, "OS\"
                 ' becomes tempFolder & "\OS\".
                 Dim source As String = tempFolder & "\" & Mid(mRelPathOSFiles, 1, Len(mRelPathOSFiles) - 1) & "\"
                 target += "\"
-                dst.MoveFolder(source, target)
+                fafh.MoveFolder(source, target)
                 ' Only the OS subfolder was moved out, so the rest of the extraction is discarded.
-                dst.KillFolder(tempFolder, True)
+                fafh.KillFolder(tempFolder, True)
                 osFolder = target
             Else
                 osFolder = tempFolder
@@ -583,7 +583,7 @@ Partial Class FormMain
                     tOSFileNameAndPath = tOSPath + tOSFileName
                     'I do not know, why I copy first 2 DOS files one by one other together, description said copy is need to be done whitout reordering
                     If CopyOS2Image_CopyOSFileToDiskImage(tOSFileName, tOSFileNameAndPath, tOperatingSystem.HideSystemFiles) = False Then 'Do not patch directly file form ROM Disk image with can be Read Olnly. Do other wise.
-                        Return CInt(eoiReturnCode.CanNotWriteToDiskImage)
+                        Return eoiReturnCode.CanNotWriteToDiskImage
                     End If
                 End If
             Next
@@ -606,10 +606,10 @@ Partial Class FormMain
                         ' Only this result code from DI_CopyFilesToDiskImage is reported as lack
                         ' of space. Every other non-zero code counts as a write failure.
                         Case -2146959248
-                            Return CInt(eoiReturnCode.NotEnoughSpaceOnDiskImage)
+                            Return eoiReturnCode.NotEnoughSpaceOnDiskImage
                         Case Else
                             'Some error - return code
-                            Return CInt(eoiReturnCode.CanNotWriteToDiskImage)
+                            Return eoiReturnCode.CanNotWriteToDiskImage
                     End Select
                 Else
                     'OK
@@ -619,9 +619,9 @@ Partial Class FormMain
                 Return 0
             End If
         Catch ex As IO.IOException
-            Return CInt(eoiReturnCode.CanNotWriteToOSFolderOnLocalDevice)
+            Return eoiReturnCode.CanNotWriteToOSFolderOnLocalDevice
         Catch ex As Exception
-            Return 5
+            Return eoiReturnCode.CanNotWriteToDiskImage
         Finally
             ' Runs on every exit, including the early returns. The backup folder holds the
             ' untouched NK.BIN, IO.SYS and Command.com saved before compression or patching.
