@@ -1,9 +1,9 @@
 Imports System.Management
 Imports System.Threading
-Imports ICSharpcode.SharpZipLib
+Imports ICSharpCode.SharpZipLib
 Imports System.ComponentModel
 Imports System.IO
-Imports ICSharpcode.SharpZipLib.GZip
+Imports ICSharpCode.SharpZipLib.GZip
 
 Partial Class FormMain
 
@@ -92,8 +92,7 @@ Partial Class FormMain
     End Sub
 
     Private Sub PropertiesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PropertiesToolStripMenuItem1.Click
-        ' -1 means no drive is selected.
-        If GlobalSelectedDriveNumber <> -1 Then
+        If GlobalSelectedDriveNumber <> NO_DRIVE_SELECTED Then
             OpenDriveProperties()
         Else
             MsgBox(gLocalize.GetString("NoDriveSelected"), MsgBoxStyle.Information, gLocalize.GetString("AppName"))

@@ -63,7 +63,7 @@ Partial Friend Class FormMain
         Dim myThreadHelper As New ThreadHelper
         Dim myWorker As BackgroundWorker
         Dim myFileAndFolderHelper As New FileAndFolderHelper
-        Dim unusedSpaceAfterImageSize As Long
+        Dim cardDiskSize As Long
         Dim extractedDiskImageFileName As String
         Dim extractedImageFolder As String
         Dim imageDiskInfo As New DriveInformation
@@ -81,7 +81,7 @@ Partial Friend Class FormMain
         extractedDiskImageFileName = GetTempFileName()
         ' Card size is read before the image is opened, because the size calculation for the last
         ' partition needs it.
-        unusedSpaceAfterImageSize = gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize
+        cardDiskSize = gDriveInformationTable(GlobalSelectedDriveNumber).DiskSize
 
         lRet = 0
         myWorker = CType(sender, BackgroundWorker)
@@ -134,14 +134,14 @@ Partial Friend Class FormMain
                 ' would share one source folder. The fallback is set before the lRet check, so a
                 ' failed call still throws.
                 If cardVolumeInformation.VolumeName = "" Then
-                    cardVolumeInformation.VolumeName = "Volume" & iPartition
+                    cardVolumeInformation.VolumeName = DEFAULT_VOLUME_NAME & iPartition
                 End If
                 If lRet Then
                     myThreadHelper.ThreadHelperThrowSaveException(sender, gLocalize.GetString("CanNotGetVolumeInfo"))
                 End If
                 ' These partition type IDs make the card partition hidden; any other type clears the
                 ' flag, so no flag from an earlier layout is kept.
-                If imagePartition.PartitionType = &H1B Or imagePartition.PartitionType = &H16 Or imagePartition.PartitionType = &H14 Or imagePartition.PartitionType = &H1C Or imagePartition.PartitionType = &H11 Or imagePartition.PartitionType = &H1E Then
+                If imagePartition.PartitionType = PARTITION_FAT_32_HIDDEN Or imagePartition.PartitionType = PARTITION_FAT_16_HIDDEN_BIGGER32 Or imagePartition.PartitionType = PARTITION_FAT_16_HIDDEN_SMALLER32 Or imagePartition.PartitionType = PARTITION_FAT_32_XINT13_HIDDEN Or imagePartition.PartitionType = PARTITION_FAT_12_HIDDEN Or imagePartition.PartitionType = &H1E Then
                     gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = True
                 Else
                     gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(iPartition).Hidden = False
@@ -150,7 +150,7 @@ Partial Friend Class FormMain
                 gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataSourceFolder = extractedImageFolder & "\" & cardVolumeInformation.VolumeName
                 gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).ApplicationDataTargetFolder = "\"
                 gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).CreateVolume = True
-                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionType = 4
+                gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionType = PARTITION_FAT_16
                 gDriveInformationTable(selectedDriveNumber).Partitions(iPartition).PartitionSize = imagePartition.PartitionSize
             Next
 
@@ -164,7 +164,7 @@ Partial Friend Class FormMain
             ' 3,700,000,000.
             ' An image without partitions has no last partition.
             If imageDiskInfo.PartitionCnt > 0 Then
-                gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (unusedSpaceAfterImageSize - imageDiskInfo.DiskSize)
+                gDriveInformationTable(selectedDriveNumber).Partitions(imageDiskInfo.PartitionCnt - 1).PartitionSize = imagePartition.PartitionSize + (cardDiskSize - imageDiskInfo.DiskSize)
             End If
 
             ' The OS source is partition 0's folder under extractedImageFolder.
@@ -189,7 +189,7 @@ Partial Friend Class FormMain
             action.ExtendedOSCopy = False
             action.ForceUsedGeometry = forcedDiskGeometry
             ' The action accepts devices up to 8192 MB.
-            action.MaxSizeOfDeviceMB = 8192
+            action.MaxSizeOfDeviceMB = COMPACTFLASH_SIZE_8GB_MB
             action.Name = "Restore Disk Image and adpat size"
             action.OSFilesDescription = ""
             EOI_InstallOperatingSystemToDisk(sender, e, 100, True, action)
@@ -248,7 +248,7 @@ Partial Friend Class FormMain
                 ' Only configs that define both bootloader names take part in detection.
                 If Not bootloaderFAT16 = "" And Not bootloaderFAT32 = "" Then
                     ' True restarts the listing; the loop ends when the call returns nonzero.
-                    lRet = DI_FindNextVolumeDirEntry(0, True, 128, fileInfo, fileAttributes)
+                    lRet = DI_FindNextVolumeDirEntry(0, True, FILE_ATTRIBUTE_NORMAL, fileInfo, fileAttributes)
 
                     Do Until lRet
                         fileInfo = fileInfo.ToUpper
@@ -260,7 +260,7 @@ Partial Friend Class FormMain
                             availableOSConfig.Add(eoiOSConfig.Name, eoiOSConfig.Name)
                         End If
 
-                        lRet = DI_FindNextVolumeDirEntry(0, False, 128, fileInfo, fileAttributes)
+                        lRet = DI_FindNextVolumeDirEntry(0, False, FILE_ATTRIBUTE_NORMAL, fileInfo, fileAttributes)
                     Loop
                 End If
             Next
@@ -284,13 +284,13 @@ Partial Friend Class FormMain
                 Throw New ApplicationException(gLocalize.GetString("CanNotGetDiskInfo"))
             End If
 
-            Dim availableCollection As Object
+            Dim osName As Object
 
-            For Each availableCollection In availableOSConfig
+            For Each osName In availableOSConfig
                 For Each eoiOSConfig In gApplicationDefinedOSConfig
                     If IsNothing(eoiOSConfig.Name) Then Exit For
-                    If eoiOSConfig.Name = availableCollection.ToString And eoiOSConfig.MinPartitionCount = tmpDriveInfo.PartitionCnt Then
-                        matchRequiredNumOfPartitions.Add(availableCollection.ToString, availableCollection.ToString)
+                    If eoiOSConfig.Name = osName.ToString And eoiOSConfig.MinPartitionCount = tmpDriveInfo.PartitionCnt Then
+                        matchRequiredNumOfPartitions.Add(osName.ToString, osName.ToString)
                     End If
                 Next
             Next
@@ -469,8 +469,6 @@ Partial Friend Class FormMain
     End Sub
 
     Private Sub ButtonSelectSETTINGSREGPath_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ButtonSelectSETTINGSREGPath.Click
-        Dim settingsREGPath As String
-
         Try
             With CommonDialogOpen
                 .RestoreDirectory = True
@@ -484,8 +482,7 @@ Partial Friend Class FormMain
                 If (.ShowDialog <> System.Windows.Forms.DialogResult.OK) Then
                     Exit Sub
                 End If
-                settingsREGPath = .FileName
-                TextBoxSETTINGSREG.Text = settingsREGPath
+                TextBoxSETTINGSREG.Text = .FileName
             End With
         Catch excep As Exception
             MsgBox(excep.Message, MsgBoxStyle.Information, gLocalize.GetString("AppName"))
