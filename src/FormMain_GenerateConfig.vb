@@ -16,201 +16,199 @@ Partial Friend Class FormMain
     ' Fills every action entry field by field; any failure is rethrown as one ApplicationException
     ' with a localized message.
     Try
-      ' CShort turns the enum value into the array index; a value outside the bounds of
-      ' gEOIActions raises an exception that the Catch below rewraps.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).Name = _
         gLocalize.GetString("ActionInstallIxneZaCE")
       ' Each action's OS string matches the Name of one entry in ConfigureAllOS character for
       ' character ("MS-DOS", "EMPTY" and so on); keep both sides identical when renaming either.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).OS = _
         "DALVIRO Windows CE 5.0/6.0"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).Description = _
         gLocalize.GetString("ActionInstallIxneZaCEDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).OSFilesDescription = _
         gLocalize.GetString("ActionInstallIxneZaCEOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).ExtendedOSCopy = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).MaxSizeOfDeviceMB =
-        32868
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).ExtendedOSCopy = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).MaxSizeOfDeviceMB =
+        COMPACTFLASH_SIZE_32GB_MB
       ' Only this action asks for the first partition to be hidden; it goes with the DALVIRO OS,
       ' whose layout requires two partitions.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).HidePartitionOne = _
         eoiHidePartition.Yes
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsCE)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsCE).ExtendedAction = False
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).Name = _
         gLocalize.GetString("ActionInstallStandardWindowsCE")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).OS = _
         "Microsoft Windows CE"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).Description = _
         gLocalize.GetString("ActionInstallStandardWindowsCEDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).OSFilesDescription = _
         gLocalize.GetString("ActionInstallStandardWindowsCEOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).MaxSizeOfDeviceMB = _
-        32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).MaxSizeOfDeviceMB = _
+        COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).HidePartitionOne = _
         eoiHidePartition.DoesNotMatter
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE)).ExtendedAction = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallStandardWindowsCE).ExtendedAction = True
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).Name = _
         gLocalize.GetString("ActionInstallIxneZaXPE")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).OS = _
         "Microsoft Windows XP Embedded"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).Description = _
         gLocalize.GetString("ActionInstallIxneZaXPEDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).OSFilesDescription = _
         gLocalize.GetString("ActionInstallIxneZaXPEOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).MaxSizeOfDeviceMB = _
-        32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).MaxSizeOfDeviceMB = _
+        COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPE).ExtendedAction = False
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).Name = _
         gLocalize.GetString("ActionInstallIxneZaXPESec")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).OS = _
         "Microsoft Windows XP Embedded"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).Description = _
         gLocalize.GetString("ActionInstallIxneZaXPESecDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).OSFilesDescription = _
         gLocalize.GetString("ActionInstallIxneZaXPESecOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).ExtendedOSCopy = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).MaxSizeOfDeviceMB = _
-        32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).ExtendedOSCopy = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).MaxSizeOfDeviceMB = _
+        COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition)).ExtendedAction = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallBrWindowsXPESecondaryPartition).ExtendedAction = True
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).Name = _
         gLocalize.GetString("ActionCreateBIOSUpdate")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).OS = _
         "MS-DOS"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).Description = _
         gLocalize.GetString("ActionCreateBIOSUpdateDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).OSFilesDescription = _
         gLocalize.GetString("ActionCreateBIOSUpdateOSText")
       ' Among the actions that assign this flag, only this one and the BIOS CF action support BIOS
       ' updates.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).BIOSUpdateSupport = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).BIOSUpdateSupport = True
       ' Only this action and the MS-DOS stick action use Windows geometry; all other actions force
       ' EOI geometry.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.Windows
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).ExtendedOSCopy = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).MaxSizeOfDeviceMB = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).ExtendedOSCopy = False
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).MaxSizeOfDeviceMB = _
         0
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSUpdate)).ExtendedAction = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSUpdate).ExtendedAction = True
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).Name = _
         gLocalize.GetString("ActionCreateMSDOSStick")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).OS = _
         "MS-DOS"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).Description = _
         gLocalize.GetString("ActionCreateMSDOSStickDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).OSFilesDescription = _
         gLocalize.GetString("ActionCreateMSDOSStickOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.Windows
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).MaxSizeOfDeviceMB = 0
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).MaxSizeOfDeviceMB = 0
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSStick)).ExtendedAction = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSStick).ExtendedAction = True
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).Name = _
         gLocalize.GetString("ActionFormatDevice")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).OS = _
         "EMPTY"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).Description = _
         gLocalize.GetString("ActionFormatDeviceDescr")
       ' The format action installs no OS (InstallOS is False below), so it has no OS file text;
       ' this matches the EMPTY layout with zero OS files.
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).OSFilesDescription = _
         ""
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).ExtendedOSCopy = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).InstallOS = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).MaxSizeOfDeviceMB = 0
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).ExtendedOSCopy = False
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).InstallOS = False
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).MaxSizeOfDeviceMB = 0
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionFormatDevice)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionFormatDevice).ExtendedAction = False
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).Name = _
         gLocalize.GetString("ActionCreateMSDOSCF")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).OS = _
         "MS-DOS"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).Description = _
         gLocalize.GetString("ActionCreateMSDOSCFDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).OSFilesDescription = _
         gLocalize.GetString("ActionCreateMSDOSCFOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).BIOSUpdateSupport = False
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).BIOSUpdateSupport = False
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).MaxSizeOfDeviceMB = 32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).MaxSizeOfDeviceMB = COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateMSDOSCF)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateMSDOSCF).ExtendedAction = False
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).Name = _
         gLocalize.GetString("ActionCreateBIOSCF")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).OS = _
         "MS-DOS"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).Description = _
         gLocalize.GetString("ActionCreateBIOSCFDescr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).OSFilesDescription = _
         gLocalize.GetString("ActionCreateBIOSCFOSText")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).BIOSUpdateSupport = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).BIOSUpdateSupport = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).MaxSizeOfDeviceMB = 32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).MaxSizeOfDeviceMB = COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionCreateBIOSCF)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionCreateBIOSCF).ExtendedAction = False
 
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).Name = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).Name = _
         gLocalize.GetString("ActionInstallWES7")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).OS = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).OS = _
         "Windows Embedded Standard 7"
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).Description = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).Description = _
         gLocalize.GetString("ActionInstallWES7Descr")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).OSFilesDescription = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).OSFilesDescription = _
         gLocalize.GetString("ActionInstallWES7Text")
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).ForceUsedGeometry = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).ForceUsedGeometry = _
         eoiForcedUsedDiskGeometry.EOI
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).ExtendedOSCopy = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).InstallOS = True
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).MaxSizeOfDeviceMB = 32868
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).HidePartitionOne = _
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).ExtendedOSCopy = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).InstallOS = True
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).MaxSizeOfDeviceMB = COMPACTFLASH_SIZE_32GB_MB
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).HidePartitionOne = _
         eoiHidePartition.No
-      gEOIActions(CShort(EOIActionNumTypes.eEOIActionInstallWES7)).ExtendedAction = False
+      gEOIActions(EOIActionNumTypes.eEOIActionInstallWES7).ExtendedAction = False
 
     Catch ex As Exception
       ' The localized prefix is joined directly to the inner message, so the resource text must
