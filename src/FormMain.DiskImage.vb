@@ -316,7 +316,7 @@ EventExitSub:
         ' Clear the partition list.
         ListViewPartitions.Items.Clear()
 
-        ' If the user selected the image node, GlobalSelectedDriveNumber = -1.
+        ' If the user selected the image node, GlobalSelectedDriveNumber = NO_DRIVE_SELECTED.
         If GlobalSelectedDriveNumber = NO_DRIVE_SELECTED Then Exit Sub
         Try
             For iCount = 0 To gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt - 1

@@ -581,7 +581,7 @@ Partial Friend Class FormMain
             Dim LastPartitionNr As Integer = gDriveInformationTable(GlobalSelectedDriveNumber).PartitionCnt - 1
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).PartitionSize = 0
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).VolumeSize = 0
-            gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).PartitionType = 0
+            gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).PartitionType = PARTITION_ENTRY_UNUSED
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).Hidden = False
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).ApplicationDataSourceFolder = ""
             gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(LastPartitionNr).ApplicationDataTargetFolder = ""

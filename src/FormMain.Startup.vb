@@ -171,7 +171,7 @@ Error_Handler:
         ' decremented last.
         gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(i).PartitionSize = 0
         gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(i).VolumeSize = 0
-        gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(i).PartitionType = 0
+        gDriveInformationTable(GlobalSelectedDriveNumber).Partitions(i).PartitionType = PARTITION_ENTRY_UNUSED
         gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(i).DataSize = 0
         gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(i).FreeSize = 0
         gDriveInformationTable(GlobalSelectedDriveNumber).Volumes(i).Format = 0

@@ -414,7 +414,7 @@ Module ModuleGlobalConstants
         Dim CreateVolume As Boolean
         Dim Hidden As Boolean
         Public Sub Clear()
-            PartitionType = 0
+            PartitionType = PARTITION_ENTRY_UNUSED
             PartitionSize = 0
             VolumeSize = 0
             ApplicationDataSourceFolder = ""
